@@ -1,0 +1,4 @@
+Partial Class fYamb2
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class fYamb4
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents l1DGMin As System.Windows.Forms.Label
+    Friend WithEvents l1DGMax As System.Windows.Forms.Label
+    Friend WithEvents l1GDMin As System.Windows.Forms.Label
+    Friend WithEvents l1GDMax As System.Windows.Forms.Label
+    Friend WithEvents l1SMin As System.Windows.Forms.Label
+    Friend WithEvents l1SMax As System.Windows.Forms.Label
+    Friend WithEvents l1DMin As System.Windows.Forms.Label
+    Friend WithEvents l1DMax As System.Windows.Forms.Label
+    Friend WithEvents l1N6 As System.Windows.Forms.Label
+    Friend WithEvents l1N5 As System.Windows.Forms.Label
+    Friend WithEvents l1N4 As System.Windows.Forms.Label
+    Friend WithEvents l1N3 As System.Windows.Forms.Label
+    Friend WithEvents l1N2 As System.Windows.Forms.Label
+    Friend WithEvents l1N1 As System.Windows.Forms.Label
+    Friend WithEvents l1R6 As System.Windows.Forms.Label
+    Friend WithEvents l1R5 As System.Windows.Forms.Label
+    Friend WithEvents l1R4 As System.Windows.Forms.Label
+    Friend WithEvents l1R3 As System.Windows.Forms.Label
+    Friend WithEvents l1R2 As System.Windows.Forms.Label
+    Friend WithEvents l1R1 As System.Windows.Forms.Label
+    Friend WithEvents l1G6 As System.Windows.Forms.Label
+    Friend WithEvents l1G5 As System.Windows.Forms.Label
+    Friend WithEvents l1G4 As System.Windows.Forms.Label
+    Friend WithEvents l1G3 As System.Windows.Forms.Label
+    Friend WithEvents l1G2 As System.Windows.Forms.Label
+    Friend WithEvents l1G1 As System.Windows.Forms.Label
+    Friend WithEvents l1DG6 As System.Windows.Forms.Label
+    Friend WithEvents l1DG5 As System.Windows.Forms.Label
+    Friend WithEvents l1DG4 As System.Windows.Forms.Label
+    Friend WithEvents l1DG3 As System.Windows.Forms.Label
+    Friend WithEvents l1DG2 As System.Windows.Forms.Label
+    Friend WithEvents l1DG1 As System.Windows.Forms.Label
+    Friend WithEvents l1GD6 As System.Windows.Forms.Label
+    Friend WithEvents l1GD5 As System.Windows.Forms.Label
+    Friend WithEvents l1GD4 As System.Windows.Forms.Label
+    Friend WithEvents l1GD3 As System.Windows.Forms.Label
+    Friend WithEvents l1GD2 As System.Windows.Forms.Label
+    Friend WithEvents l1GD1 As System.Windows.Forms.Label
+    Friend WithEvents l1S6 As System.Windows.Forms.Label
+    Friend WithEvents l1S5 As System.Windows.Forms.Label
+    Friend WithEvents l1S4 As System.Windows.Forms.Label
+    Friend WithEvents l1S3 As System.Windows.Forms.Label
+    Friend WithEvents l1S2 As System.Windows.Forms.Label
+    Friend WithEvents l1S1 As System.Windows.Forms.Label
+    Friend WithEvents l1D6 As System.Windows.Forms.Label
+    Friend WithEvents l1D5 As System.Windows.Forms.Label
+    Friend WithEvents l1D4 As System.Windows.Forms.Label
+    Friend WithEvents l1D3 As System.Windows.Forms.Label
+    Friend WithEvents l1D2 As System.Windows.Forms.Label
+    Friend WithEvents l1D1 As System.Windows.Forms.Label
+End Class

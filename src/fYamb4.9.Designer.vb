@@ -1,0 +1,56 @@
+Partial Class fYamb4
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lSKare As System.Windows.Forms.Label
+    Friend WithEvents lSFul As System.Windows.Forms.Label
+    Friend WithEvents lSKenta As System.Windows.Forms.Label
+    Friend WithEvents lSTriling As System.Windows.Forms.Label
+    Friend WithEvents lS2para As System.Windows.Forms.Label
+    Friend WithEvents lDYamb As System.Windows.Forms.Label
+    Friend WithEvents lDKare As System.Windows.Forms.Label
+    Friend WithEvents lDFul As System.Windows.Forms.Label
+    Friend WithEvents lDKenta As System.Windows.Forms.Label
+    Friend WithEvents lDTriling As System.Windows.Forms.Label
+    Friend WithEvents lD2para As System.Windows.Forms.Label
+    Friend WithEvents lNMin As System.Windows.Forms.Label
+    Friend WithEvents lNMax As System.Windows.Forms.Label
+    Friend WithEvents lRMin As System.Windows.Forms.Label
+    Friend WithEvents lRMax As System.Windows.Forms.Label
+    Friend WithEvents lGMin As System.Windows.Forms.Label
+    Friend WithEvents lGMax As System.Windows.Forms.Label
+    Friend WithEvents lDGMin As System.Windows.Forms.Label
+    Friend WithEvents lDGMax As System.Windows.Forms.Label
+    Friend WithEvents lGDMin As System.Windows.Forms.Label
+    Friend WithEvents lGDMax As System.Windows.Forms.Label
+    Friend WithEvents lSMin As System.Windows.Forms.Label
+    Friend WithEvents lSMax As System.Windows.Forms.Label
+    Friend WithEvents lDMin As System.Windows.Forms.Label
+    Friend WithEvents lDMax As System.Windows.Forms.Label
+    Friend WithEvents lN6 As System.Windows.Forms.Label
+    Friend WithEvents lN5 As System.Windows.Forms.Label
+    Friend WithEvents lN4 As System.Windows.Forms.Label
+    Friend WithEvents lN3 As System.Windows.Forms.Label
+    Friend WithEvents lN2 As System.Windows.Forms.Label
+    Friend WithEvents lN1 As System.Windows.Forms.Label
+    Friend WithEvents lR6 As System.Windows.Forms.Label
+    Friend WithEvents lR5 As System.Windows.Forms.Label
+    Friend WithEvents lR4 As System.Windows.Forms.Label
+    Friend WithEvents lR3 As System.Windows.Forms.Label
+    Friend WithEvents lR2 As System.Windows.Forms.Label
+    Friend WithEvents lR1 As System.Windows.Forms.Label
+    Friend WithEvents lG6 As System.Windows.Forms.Label
+    Friend WithEvents lG5 As System.Windows.Forms.Label
+    Friend WithEvents lG4 As System.Windows.Forms.Label
+    Friend WithEvents lG3 As System.Windows.Forms.Label
+    Friend WithEvents lG2 As System.Windows.Forms.Label
+    Friend WithEvents lG1 As System.Windows.Forms.Label
+    Friend WithEvents lDG6 As System.Windows.Forms.Label
+    Friend WithEvents lDG5 As System.Windows.Forms.Label
+    Friend WithEvents lDG4 As System.Windows.Forms.Label
+    Friend WithEvents lDG3 As System.Windows.Forms.Label
+    Friend WithEvents lDG2 As System.Windows.Forms.Label
+    Friend WithEvents lDG1 As System.Windows.Forms.Label
+    Friend WithEvents lGD6 As System.Windows.Forms.Label
+    Friend WithEvents lGD5 As System.Windows.Forms.Label
+    Friend WithEvents lGD4 As System.Windows.Forms.Label
+End Class
