@@ -1,37 +1,6 @@
 Partial Public Class fYamb1
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents lNMin As System.Windows.Forms.Label
-    Friend WithEvents lNMax As System.Windows.Forms.Label
-    Friend WithEvents lSNMin As System.Windows.Forms.Label
-    Friend WithEvents lSNMax As System.Windows.Forms.Label
-    Friend WithEvents lN3 As System.Windows.Forms.Label
-    Friend WithEvents lN2 As System.Windows.Forms.Label
-    Friend WithEvents lN1 As System.Windows.Forms.Label
-    Friend WithEvents lSN1 As System.Windows.Forms.Label
-    Friend WithEvents lZ2N As System.Windows.Forms.Label
-    Friend WithEvents lZ2SN As System.Windows.Forms.Label
-    Friend WithEvents lZ2R As System.Windows.Forms.Label
-    Friend WithEvents lZ2G As System.Windows.Forms.Label
-    Friend WithEvents lZ2DG As System.Windows.Forms.Label
-    Friend WithEvents lZ2GD As System.Windows.Forms.Label
-    Friend WithEvents lZ2S As System.Windows.Forms.Label
-    Friend WithEvents lZ2D As System.Windows.Forms.Label
-    Friend WithEvents lZbir1 As System.Windows.Forms.Label
-    Friend WithEvents lZbir2 As System.Windows.Forms.Label
-    Friend WithEvents lZbir3 As System.Windows.Forms.Label
-    Friend WithEvents lZBIR As System.Windows.Forms.Label
-    Friend WithEvents lPlayer As System.Windows.Forms.Label
-    Friend WithEvents l1 As System.Windows.Forms.Label
-    Friend WithEvents l2 As System.Windows.Forms.Label
-    Friend WithEvents l3 As System.Windows.Forms.Label
-    Friend WithEvents l4 As System.Windows.Forms.Label
-    Friend WithEvents l5 As System.Windows.Forms.Label
-    Friend WithEvents lBacanje As System.Windows.Forms.Label
-    Friend WithEvents cBacaj As System.Windows.Forms.Button
-    Friend WithEvents SN As System.Windows.Forms.Panel
-    Friend WithEvents lSample As System.Windows.Forms.Label
-
     ''' <summary>
     ''' Writes the five-dice sum into lNMax, scores the column and ends the turn. The guards run in
     ''' this order, and each one exits without using up a move.
