@@ -124,54 +124,6 @@ L0:
         ' Any answer other than Yes returns here, before any setting, label or file is touched.
         If vm <> MsgBoxResult.Yes Then Exit Sub
 
-        My.Settings("Naj1") = "Player"
-        My.Settings("Naj2") = "Player"
-        My.Settings("Naj3") = "Player"
-        My.Settings("Naj4") = "Player"
-        My.Settings("Naj5") = "Player"
-        My.Settings("Naj6") = "Player"
-        My.Settings("Naj7") = "Player"
-        My.Settings("Naj8") = "Player"
-        My.Settings("Naj9") = "Player"
-        My.Settings("Naj10") = "Player"
-
-        ' Scores are stored as the number 0. The labels below get them through implicit conversion
-        ' to text.
-        My.Settings("Naj1rez") = 0
-        My.Settings("Naj2rez") = 0
-        My.Settings("Naj3rez") = 0
-        My.Settings("Naj4rez") = 0
-        My.Settings("Naj5rez") = 0
-        My.Settings("Naj6rez") = 0
-        My.Settings("Naj7rez") = 0
-        My.Settings("Naj8rez") = 0
-        My.Settings("Naj9rez") = 0
-        My.Settings("Naj10rez") = 0
-
-        ' The labels are reloaded from the settings rather than set directly, so they show exactly
-        ' the values that Save will write.
-        lNaj1.Text = My.Settings("Naj1")
-        lNaj2.Text = My.Settings("Naj2")
-        lNaj3.Text = My.Settings("Naj3")
-        lNaj4.Text = My.Settings("Naj4")
-        lNaj5.Text = My.Settings("Naj5")
-        lNaj6.Text = My.Settings("Naj6")
-        lNaj7.Text = My.Settings("Naj7")
-        lNaj8.Text = My.Settings("Naj8")
-        lNaj9.Text = My.Settings("Naj9")
-        lNaj10.Text = My.Settings("Naj10")
-
-        lRez1.Text = My.Settings("Naj1rez")
-        lRez2.Text = My.Settings("Naj2rez")
-        lRez3.Text = My.Settings("Naj3rez")
-        lRez4.Text = My.Settings("Naj4rez")
-        lRez5.Text = My.Settings("Naj5rez")
-        lRez6.Text = My.Settings("Naj6rez")
-        lRez7.Text = My.Settings("Naj7rez")
-        lRez8.Text = My.Settings("Naj8rez")
-        lRez9.Text = My.Settings("Naj9rez")
-        lRez10.Text = My.Settings("Naj10rez")
-
         'png brisanje
         Dim ss As String
         ' Same path rule as the score click handlers: the rez value, then the ID value, under the
@@ -229,6 +181,54 @@ L0:
             System.IO.File.Delete(ss)
         End If
 
+        My.Settings("Naj1") = "Player"
+        My.Settings("Naj2") = "Player"
+        My.Settings("Naj3") = "Player"
+        My.Settings("Naj4") = "Player"
+        My.Settings("Naj5") = "Player"
+        My.Settings("Naj6") = "Player"
+        My.Settings("Naj7") = "Player"
+        My.Settings("Naj8") = "Player"
+        My.Settings("Naj9") = "Player"
+        My.Settings("Naj10") = "Player"
+
+        ' Scores are stored as the number 0. The labels below get them through implicit conversion
+        ' to text.
+        My.Settings("Naj1rez") = 0
+        My.Settings("Naj2rez") = 0
+        My.Settings("Naj3rez") = 0
+        My.Settings("Naj4rez") = 0
+        My.Settings("Naj5rez") = 0
+        My.Settings("Naj6rez") = 0
+        My.Settings("Naj7rez") = 0
+        My.Settings("Naj8rez") = 0
+        My.Settings("Naj9rez") = 0
+        My.Settings("Naj10rez") = 0
+
+        ' The labels are reloaded from the settings rather than set directly, so they show exactly
+        ' the values that Save will write.
+        lNaj1.Text = My.Settings("Naj1")
+        lNaj2.Text = My.Settings("Naj2")
+        lNaj3.Text = My.Settings("Naj3")
+        lNaj4.Text = My.Settings("Naj4")
+        lNaj5.Text = My.Settings("Naj5")
+        lNaj6.Text = My.Settings("Naj6")
+        lNaj7.Text = My.Settings("Naj7")
+        lNaj8.Text = My.Settings("Naj8")
+        lNaj9.Text = My.Settings("Naj9")
+        lNaj10.Text = My.Settings("Naj10")
+
+        lRez1.Text = My.Settings("Naj1rez")
+        lRez2.Text = My.Settings("Naj2rez")
+        lRez3.Text = My.Settings("Naj3rez")
+        lRez4.Text = My.Settings("Naj4rez")
+        lRez5.Text = My.Settings("Naj5rez")
+        lRez6.Text = My.Settings("Naj6rez")
+        lRez7.Text = My.Settings("Naj7rez")
+        lRez8.Text = My.Settings("Naj8rez")
+        lRez9.Text = My.Settings("Naj9rez")
+        lRez10.Text = My.Settings("Naj10rez")
+
         ' Nothing reaches disk until this Save. An error in any earlier step jumps to L0, so
         ' values already changed stay only in memory for this run.
         My.Settings.Save()
@@ -257,53 +257,6 @@ L0:
         vm = MsgBox("Da li ste sigurni?" & vbCrLf & "Svi rezultati će biti nepovratno obrisani!", vbYesNo)
 
         If vm <> MsgBoxResult.Yes Then Exit Sub
-
-        '4 igraca
-        My.Settings("Naj4_1") = "Player"
-        My.Settings("Naj4_2") = "Player"
-        My.Settings("Naj4_3") = "Player"
-        My.Settings("Naj4_4") = "Player"
-        My.Settings("Naj4_5") = "Player"
-        My.Settings("Naj4_6") = "Player"
-        My.Settings("Naj4_7") = "Player"
-        My.Settings("Naj4_8") = "Player"
-        My.Settings("Naj4_9") = "Player"
-        My.Settings("Naj4_10") = "Player"
-
-        ' Only keys starting with "Naj4_" change in this handler. The one-or-two-player entries
-        ' "Naj1" to "Naj10" stay as they are.
-        My.Settings("Naj4_1rez") = 0
-        My.Settings("Naj4_2rez") = 0
-        My.Settings("Naj4_3rez") = 0
-        My.Settings("Naj4_4rez") = 0
-        My.Settings("Naj4_5rez") = 0
-        My.Settings("Naj4_6rez") = 0
-        My.Settings("Naj4_7rez") = 0
-        My.Settings("Naj4_8rez") = 0
-        My.Settings("Naj4_9rez") = 0
-        My.Settings("Naj4_10rez") = 0
-
-        l4Naj1.Text = My.Settings("Naj4_1")
-        l4Naj2.Text = My.Settings("Naj4_2")
-        l4Naj3.Text = My.Settings("Naj4_3")
-        l4Naj4.Text = My.Settings("Naj4_4")
-        l4Naj5.Text = My.Settings("Naj4_5")
-        l4Naj6.Text = My.Settings("Naj4_6")
-        l4Naj7.Text = My.Settings("Naj4_7")
-        l4Naj8.Text = My.Settings("Naj4_8")
-        l4Naj9.Text = My.Settings("Naj4_9")
-        l4Naj10.Text = My.Settings("Naj4_10")
-
-        l4Rez1.Text = My.Settings("Naj4_1rez")
-        l4Rez2.Text = My.Settings("Naj4_2rez")
-        l4Rez3.Text = My.Settings("Naj4_3rez")
-        l4Rez4.Text = My.Settings("Naj4_4rez")
-        l4Rez5.Text = My.Settings("Naj4_5rez")
-        l4Rez6.Text = My.Settings("Naj4_6rez")
-        l4Rez7.Text = My.Settings("Naj4_7rez")
-        l4Rez8.Text = My.Settings("Naj4_8rez")
-        l4Rez9.Text = My.Settings("Naj4_9rez")
-        l4Rez10.Text = My.Settings("Naj4_10rez")
 
         'png brisanje
 
@@ -359,6 +312,53 @@ L0:
         If Dir(ss) <> "" Then
             System.IO.File.Delete(ss)
         End If
+
+        '4 igraca
+        My.Settings("Naj4_1") = "Player"
+        My.Settings("Naj4_2") = "Player"
+        My.Settings("Naj4_3") = "Player"
+        My.Settings("Naj4_4") = "Player"
+        My.Settings("Naj4_5") = "Player"
+        My.Settings("Naj4_6") = "Player"
+        My.Settings("Naj4_7") = "Player"
+        My.Settings("Naj4_8") = "Player"
+        My.Settings("Naj4_9") = "Player"
+        My.Settings("Naj4_10") = "Player"
+
+        ' Only keys starting with "Naj4_" change in this handler. The one-or-two-player entries
+        ' "Naj1" to "Naj10" stay as they are.
+        My.Settings("Naj4_1rez") = 0
+        My.Settings("Naj4_2rez") = 0
+        My.Settings("Naj4_3rez") = 0
+        My.Settings("Naj4_4rez") = 0
+        My.Settings("Naj4_5rez") = 0
+        My.Settings("Naj4_6rez") = 0
+        My.Settings("Naj4_7rez") = 0
+        My.Settings("Naj4_8rez") = 0
+        My.Settings("Naj4_9rez") = 0
+        My.Settings("Naj4_10rez") = 0
+
+        l4Naj1.Text = My.Settings("Naj4_1")
+        l4Naj2.Text = My.Settings("Naj4_2")
+        l4Naj3.Text = My.Settings("Naj4_3")
+        l4Naj4.Text = My.Settings("Naj4_4")
+        l4Naj5.Text = My.Settings("Naj4_5")
+        l4Naj6.Text = My.Settings("Naj4_6")
+        l4Naj7.Text = My.Settings("Naj4_7")
+        l4Naj8.Text = My.Settings("Naj4_8")
+        l4Naj9.Text = My.Settings("Naj4_9")
+        l4Naj10.Text = My.Settings("Naj4_10")
+
+        l4Rez1.Text = My.Settings("Naj4_1rez")
+        l4Rez2.Text = My.Settings("Naj4_2rez")
+        l4Rez3.Text = My.Settings("Naj4_3rez")
+        l4Rez4.Text = My.Settings("Naj4_4rez")
+        l4Rez5.Text = My.Settings("Naj4_5rez")
+        l4Rez6.Text = My.Settings("Naj4_6rez")
+        l4Rez7.Text = My.Settings("Naj4_7rez")
+        l4Rez8.Text = My.Settings("Naj4_8rez")
+        l4Rez9.Text = My.Settings("Naj4_9rez")
+        l4Rez10.Text = My.Settings("Naj4_10rez")
 
         ' As in the other clear handler, this Save is the only write to disk, and an earlier error
         ' skips it.

@@ -1,5 +1,11 @@
 Public Class fMain
 
+    ''' <summary>
+    ''' Set by the first main menu of a run. The command line is read only then, so a later main
+    ''' menu (from "Glavni meni") does not open the same file again and close itself.
+    ''' </summary>
+    Private Shared bArgumentiProcitani As Boolean
+
     Private Sub cIzlaz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cIzlaz.Click
         Call sndPlay("click.wav")
         Me.Close()
@@ -190,7 +196,9 @@ errorHandler:
         Dim s, s1, s2 As String  'ceo string, string1 do znaka '=', string2 posle znaka '='
         Dim i As Integer
         Dim sex As String
+        Dim bVecProcitani As Boolean = bArgumentiProcitani : bArgumentiProcitani = True
         For Each s In My.Application.CommandLineArgs
+            If bVecProcitani Then Exit For
             ' Skips the program's own path when it arrives as an argument, including the vshost
             ' variant when run under the debugger.
             If s = AppPath() & "\WeldeRio Yamb.exe" Then Continue For
@@ -218,6 +226,7 @@ errorHandler:
                     LoadGame(f)
                     bUcitanaIgra = True
                     CurBrojPoteza = BrPoteza
+                    sPathIgre = sIniPath
                     Me.Close()
 
                 Case "x2y"
@@ -228,6 +237,7 @@ errorHandler:
                     Load2Game(f)
                     bUcitanaIgra = True
                     CurBrojPoteza = BrPoteza
+                    sPathIgre = sIniPath
                     Me.Close()
 
                 Case "x4y"
@@ -238,6 +248,7 @@ errorHandler:
                     Load4Game(f)
                     bUcitanaIgra = True
                     CurBrojPoteza = BrPoteza
+                    sPathIgre = sIniPath
                     Me.Close()
 
                 Case Else

@@ -157,7 +157,9 @@ ErrorHandler_initialization:
                 str4 = l3
             End If
         End If
-        ' The fourth and fifth dice only join a group already started. They never start one.
+        ' The fourth die joins a group already started. When it matches a third die that found no
+        ' group (the first two dice differ from it and from each other), the two restart the second
+        ' group: its single die can no longer make three. The fifth die only joins a group.
         If l4 <> "" Then
             If l4 = str1 Then
                 If str2 = "" Then
@@ -171,6 +173,9 @@ ErrorHandler_initialization:
                 Else
                     str6 = l4
                 End If
+            ElseIf l4 = l3 Then
+                str4 = l3
+                str5 = l4
             End If
         End If
         If l5 <> "" Then
