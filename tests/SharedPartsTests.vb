@@ -175,14 +175,25 @@ Public Class SharedPartsTests
 
     <Fact>
     Public Sub IzlazEndsTheProgram()
-        Dim t As New Timer With {.Interval = 200}
+        ' The first tick presses Izlaz; a second tick only comes if the program is still running,
+        ' and then closes the menu so the run ends.
+        Dim ticks As Integer = 0
+        Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
-                               t.Stop()
-                               Klik(Application.OpenForms.OfType(Of IxriDor.fMain)().Single(), "cIzlaz_Click")
+                               ticks += 1
+                               Dim menu As IxriDor.fMain = Application.OpenForms.OfType(Of IxriDor.fMain)().Single()
+                               If ticks = 1 Then Klik(menu, "cIzlaz_Click") Else menu.Close()
                            End Sub
         t.Start()
         Dialogs.Answer(Sub() IxriDor.My.MyProject.Application.Run(New String() {}))
-        Assert.Empty(Application.OpenForms.OfType(Of IxriDor.fMain)())
+        t.Stop()
+        Assert.Equal(1, ticks)
+    End Sub
+
+    <Fact>
+    Public Sub GameOver4NamesTheWinningPair()
+        Dim shown As List(Of String) = Dialogs.Answer(Sub() IxriDor.mMain.GameOver4(300, "Marko i Ana", 200, "Iva i Uroš"))
+        Assert.Equal({"Pobednici su Marko i Ana!"}, shown)
     End Sub
 
     <Fact>
