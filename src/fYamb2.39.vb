@@ -235,7 +235,7 @@ Err_:
             Return
         End If
 
-        If SlNajava = True And lSN1.Text <> "" Then
+        If lSN1.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Return
         End If

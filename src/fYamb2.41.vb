@@ -32,7 +32,7 @@ Partial Public Class fYamb2
         ElseIf SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True And lSN3.Text <> "" Then
+        ElseIf lSN3.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
             '
@@ -190,7 +190,7 @@ err1:
         ElseIf SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True And lSN4.Text <> "" Then
+        ElseIf lSN4.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
             '

@@ -15,8 +15,8 @@ Partial Public Class fYamb2
         ' Without an announcement for this column, an entry is accepted only right after the first
         ' throw.
         If SlNajava = False And lBacanje.Text <> "1" Then MsgBox("Kolona nije najavljena!", 64) : Exit Sub
-        ' In an announced column, a box that already holds a value cannot be overwritten.
-        If SlNajava = True And lSN5.Text <> "" Then MsgBox("Polje je popunjeno!", 64) : Exit Sub
+        ' A box that already holds a value cannot be overwritten, announced or not.
+        If lSN5.Text <> "" Then MsgBox("Polje je popunjeno!", 64) : Exit Sub
         Dim NA As Microsoft.VisualBasic.MsgBoxResult
         ' NA stays at its default unless the prompt is shown, so it differs from vbNo and the
         ' entry goes ahead.
@@ -100,7 +100,7 @@ Greska:
         If RightButton = True Then RightButton = False : Exit Sub
         If Najava = True Then MsgBox("Drugo polje je najavljeno!", 64) : Exit Sub
         If SlNajava = False And lBacanje.Text <> "1" Then MsgBox("Kolona nije najavljena!", 64) : Exit Sub
-        If SlNajava = True And lSN6.Text <> "" Then MsgBox("Polje je popunjeno!", 64) : Exit Sub
+        If lSN6.Text <> "" Then MsgBox("Polje je popunjeno!", 64) : Exit Sub
         Dim NA As Microsoft.VisualBasic.MsgBoxResult
         If l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then
             NA = MsgBox("Niste izabrali nijednu kockicu!" & vbNewLine & "Nastaviti?", vbYesNo)

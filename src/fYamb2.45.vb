@@ -192,7 +192,7 @@ Err1:
         ElseIf (Not SlNajava) And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava And lSN2para.Text <> "" Then
+        ElseIf lSN2para.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -296,7 +296,7 @@ Err1:
         ElseIf (Not SlNajava) And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava And lSNTriling.Text <> "" Then
+        ElseIf lSNTriling.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If

@@ -17,9 +17,9 @@ Partial Public Class fYamb2
         If RightButton Then RightButton = False : Exit Sub
         If Najava Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
         ' Without an announcement, entry is allowed only while lBacanje reads "1". The filled-cell
-        ' check below applies only to announced entries.
+        ' check below applies with or without an announcement.
         If SlNajava = False And Not lBacanje.Text = "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : Exit Sub
-        If SlNajava And Not lSNKenta.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
+        If Not lSNKenta.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
 
         Dim PromenaPolja As MsgBoxResult
 
@@ -100,7 +100,7 @@ Err1:
         If RightButton Then RightButton = False : Exit Sub
         If Najava Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
         If SlNajava = False And Not lBacanje.Text = "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : Exit Sub
-        If SlNajava And Not lSNFul.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
+        If Not lSNFul.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
 
 
         Dim PromenaPolja As MsgBoxResult
@@ -164,7 +164,7 @@ Err1:
         If RightButton Then RightButton = False : Exit Sub
         If Najava Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
         If SlNajava = False And Not lBacanje.Text = "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : Exit Sub
-        If SlNajava And Not lSNKare.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
+        If Not lSNKare.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
 
 
         Dim PromenaPolja As MsgBoxResult
@@ -229,7 +229,7 @@ Err1:
         If RightButton Then RightButton = False : Exit Sub
         If Najava Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
         If SlNajava = False And Not lBacanje.Text = "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : Exit Sub
-        If SlNajava And Not lSNYamb.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
+        If Not lSNYamb.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
 
         Dim PromenaPolja As MsgBoxResult
         If l1.Tag = "" Or l2.Tag = "" Or l3.Tag = "" Or l4.Tag = "" Or l5.Tag = "" Then

@@ -222,7 +222,7 @@ Error1:
             If SlNajava = False And lBacanje.Text <> "1" Then
                 MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
                 Exit Sub
-            ElseIf SlNajava = True And lSNMax.Text <> "" Then
+            ElseIf lSNMax.Text <> "" Then
                 MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
                 Exit Sub
             End If

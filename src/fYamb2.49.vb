@@ -99,8 +99,8 @@ err_:   MsgBox(Err().Description, MsgBoxStyle.Critical)
         ' A field announcement and a column announcement exclude each other.
         If Najava Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : GoTo exit_ 'da vec nije nastvarljena kolona
         If Not SlNajava And Not lBacanje.Text = "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : GoTo exit_ 'da li je najavljeno polje
-        ' While the column is announced, the cell must still be empty.
-        If SlNajava And Not lSNMin.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : GoTo exit_ 'da li je popunjeno polje
+        ' Announced or not, the cell must still be empty.
+        If Not lSNMin.Text = "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : GoTo exit_ 'da li je popunjeno polje
         If l1.Tag = "" Or l2.Tag = "" Or l3.Tag = "" Or l4.Tag = "" Or l5.Tag = "" Then MsgBox("Morate da izaberete 5 kockica!", MsgBoxStyle.Information) : GoTo exit_
 
         'pisanje broja poena ako je polje na koje je kliknuto slobodno

@@ -496,7 +496,7 @@ Partial Public Class fYamb2
     ''' Asks before the window closes. When bPitaj is False, one close goes through with no
     ''' question, and bPitaj is set back to True so the next close asks again.
     ''' </summary>
-    Private Sub fYamb2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub fYamb2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not bPitaj = True Then
             bPitaj = True
             Exit Sub
@@ -514,7 +514,7 @@ Partial Public Class fYamb2
     ''' Resets the game flags and loads the saved preferences. After any error, a message is shown
     ''' and the remaining steps are skipped, so later settings may not be applied.
     ''' </summary>
-    Private Sub fYamb2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fYamb2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo L0
         Cursor.Current = Cursors.WaitCursor
         bGameOver = False

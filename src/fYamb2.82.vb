@@ -149,7 +149,7 @@ L0:
         If Najava = True Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
         ' Without a column announcement, the ones box accepts only the first throw.
         If SlNajava = False And lBacanje.Text <> "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : Exit Sub
-        If SlNajava = True And l1SN1.Text <> "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
+        If l1SN1.Text <> "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
         Dim stZnak As MsgBoxResult
         If l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then
             stZnak = MsgBox("Niste izabrali nijednu kockicu!" & vbCrLf & "Nastaviti?", MsgBoxStyle.YesNo)

@@ -186,7 +186,7 @@ ErrorHandler:
             MsgBox("Kolona nije najavljena!", 64)
             Exit Sub
         End If
-        If SlNajava = True And l1SN2.Text <> "" Then
+        If l1SN2.Text <> "" Then
             MsgBox("Polje je popunjeno!", 64)
             Exit Sub
         End If

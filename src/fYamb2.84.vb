@@ -38,8 +38,8 @@ Partial Public Class fYamb2
             Exit Sub
         End If
 
-        ' For an announced column, a box that already holds a value cannot be overwritten.
-        If (SlNajava = True And l1SN3.Text <> "") Then
+        ' A box that already holds a value cannot be overwritten, announced or not.
+        If (l1SN3.Text <> "") Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -172,7 +172,7 @@ err1:
             Exit Sub
         End If
 
-        If (SlNajava = True And l1SN4.Text <> "") Then
+        If (l1SN4.Text <> "") Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If

@@ -22,7 +22,7 @@ Partial Public Class fYamb2
         ' Writing into this column is allowed only after announcing it or straight after the first
         ' throw (lBacanje shows "1").
         If SlNajava = False And lBacanje.Text <> "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : Exit Sub
-        If SlNajava = True And l1SN5.Text <> "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
+        If l1SN5.Text <> "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
 
         Dim odgovor As MsgBoxResult
         If l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then odgovor = MsgBox("Niste izabrali nijednu kockicu!" & vbCrLf & "Nastaviti?", MsgBoxStyle.YesNo)
@@ -91,7 +91,7 @@ ErrHandler:
         If RightButton = True Then RightButton = False : Exit Sub
         If Najava = True Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
         If SlNajava = False And lBacanje.Text <> "1" Then MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information) : Exit Sub
-        If SlNajava = True And l1SN6.Text <> "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
+        If l1SN6.Text <> "" Then MsgBox("Polje je popunjeno!", MsgBoxStyle.Information) : Exit Sub
 
         Dim odgovor As MsgBoxResult
         If l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then odgovor = MsgBox("Niste izabrali nijednu kockicu!" & vbCrLf & "Nastaviti?", MsgBoxStyle.YesNo)

@@ -108,8 +108,8 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
         End If
-        ' The filled-field check runs only when the column was announced.
-        If SlNajava = True And l1SN2para.Text <> "" Then
+        ' The filled-field check runs whether or not the column was announced.
+        If l1SN2para.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -158,7 +158,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
         End If
-        If SlNajava = True And l1SNTriling.Text <> "" Then
+        If l1SNTriling.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If

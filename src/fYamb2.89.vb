@@ -28,7 +28,7 @@ Partial Class fYamb2
         ElseIf SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", vbInformation)
             Exit Sub
-        ElseIf SlNajava = True And l1SNKenta.Text <> "" Then
+        ElseIf l1SNKenta.Text <> "" Then
             MsgBox("Polje je popunjeno!", vbInformation)
             Exit Sub
         End If
@@ -128,7 +128,7 @@ Greska:
         ElseIf SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", vbInformation)
             Exit Sub
-        ElseIf SlNajava = True And l1SNFul.Text <> "" Then
+        ElseIf l1SNFul.Text <> "" Then
             MsgBox("Polje je popunjeno!", vbInformation)
             Exit Sub
         End If
@@ -210,7 +210,7 @@ Greska:
         ElseIf SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", vbInformation)
             Exit Sub
-        ElseIf SlNajava = True And l1SNKare.Text <> "" Then
+        ElseIf l1SNKare.Text <> "" Then
             MsgBox("Polje je popunjeno!", vbInformation)
             Exit Sub
         End If
@@ -293,7 +293,7 @@ Greska:
         ElseIf SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", vbInformation)
             Exit Sub
-        ElseIf SlNajava = True And l1SNYamb.Text <> "" Then
+        ElseIf l1SNYamb.Text <> "" Then
             MsgBox("Polje je popunjeno!", vbInformation)
             Exit Sub
         End If

@@ -252,7 +252,7 @@ greska:
             Exit Sub
         End If
 
-        If SlNajava And l1SNmax.Text <> "" Then
+        If l1SNmax.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If

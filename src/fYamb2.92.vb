@@ -172,9 +172,9 @@ L0:
             Exit Sub
         End If
 
-        ' This column does not use the "N" marker. With SlNajava set, the cell must still be
-        ' empty.
-        If SlNajava = True And l1SNMin.Text <> "" Then
+        ' This column does not use the "N" marker. With or without SlNajava, the cell must still
+        ' be empty.
+        If l1SNMin.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If
