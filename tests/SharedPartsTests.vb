@@ -10,6 +10,7 @@ Imports System.Reflection
 ''' dice.
 ''' </summary>
 Public Class SharedPartsTests
+    Inherits FormTests
     Private Const Skriveno As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
     Private Shared Sub Klik(ByVal f As Object, ByVal handler As String)

@@ -6,6 +6,7 @@ Imports System.Linq
 ''' dice shown after a throw, and the INI and shared settings stores keep what they are given.
 ''' </summary>
 Public Class StartTests
+    Inherits FormTests
     <Fact>
     Public Sub ProgramStartsToMainMenu()
         Dim seen As String = ""

@@ -8,6 +8,7 @@ Imports IxriDor
 ''' refused, and the last entry ends the game with the winner and the high scores.
 ''' </summary>
 Public Class Yamb2Tests
+    Inherits FormTests
     Private Shared Function Ctl(Of T)(ByVal owner As Object, ByVal name As String) As T
         Return CType(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(owner), T)
     End Function
