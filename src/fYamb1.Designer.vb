@@ -2615,6 +2615,7 @@ Partial Class fYamb1
         Me.imgTemp.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.imgTemp.TabIndex = 141
         Me.imgTemp.TabStop = False
+        Me.imgTemp.WaitOnLoad = True
         Me.imgTemp.Visible = False
         '
         'Label3

@@ -200,6 +200,7 @@ Partial Class fYamb2
         Me.imgTemp.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.imgTemp.TabIndex = 238
         Me.imgTemp.TabStop = False
+        Me.imgTemp.WaitOnLoad = True
         Me.imgTemp.Visible = False
         '
         'lPotezi

@@ -528,6 +528,7 @@ Partial Class fYamb4
         Me.imgTemp.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.imgTemp.TabIndex = 248
         Me.imgTemp.TabStop = False
+        Me.imgTemp.WaitOnLoad = True
         Me.imgTemp.Visible = False
         '
         'lPotezi

@@ -239,8 +239,16 @@ Public Class SharedPartsTests
         c.Close()
         Dim g As New IxriDor.fYamb1
         Dialogs.Answer(Sub() g.Show())
-        g.lB1.Text = "4"
-        Assert.Equal(44, g.lB1.Image.Width)
+        Dim dice As Label() = {g.lB1, g.lB2, g.lB3, g.lB4, g.lB5, g.lB6}
+        Dialogs.Answer(Sub()
+                           g.cBacaj.PerformClick()
+                           Dim stopAt As Date = Now.AddSeconds(3)
+                           Do While Now < stopAt
+                               Application.DoEvents()
+                           Loop
+                       End Sub)
+        Assert.Equal("custom", IxriDor.My.Settings.kockice)
+        Assert.All(dice, Sub(d) Assert.Equal(40 + CInt(d.Tag), d.Image.Width))
         IxriDor.mMain.bPitaj = False
         g.Close()
         IxriDor.My.Settings.kockice = "1"
