@@ -90,7 +90,7 @@ Partial Public Class fYamb4
         ' The move count drops before the check. Reaching 0 ends the game and skips the handoff
         ' below.
         BrPoteza = BrPoteza - 1
-        If BrPoteza = 0 Then GameOver4(CType(l1ZBIR.Text, Integer), lPlayer.Text, CType(l1ZBIR.Text, Integer), lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(CType(lZBIR.Text, Integer), lPlayer.Text, CType(l1ZBIR.Text, Integer), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, True, False, l1Z2SN, l1Zbir2, l1Z2SN.Text, True)
         lBacanje2.Text = CInt(0)
@@ -140,7 +140,7 @@ Partial Public Class fYamb4
 Err_Renamed_Click:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza = BrPoteza - 1
-        If BrPoteza = 0 Then GameOver4(CType(l1ZBIR.Text, Integer), lPlayer.Text, CType(l1ZBIR.Text, Integer), lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(CType(lZBIR.Text, Integer), lPlayer.Text, CType(l1ZBIR.Text, Integer), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, True, False, l1Z2SN, l1Zbir2, l1Z2SN.Text, True)
         lBacanje2.Text = CInt(0)

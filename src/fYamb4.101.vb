@@ -78,7 +78,7 @@ Partial Public Class fYamb4
         ' runs.
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4((l1ZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
+            GameOver4((lZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
         Else
             sndPlay("upis.wav")
             AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
@@ -138,7 +138,7 @@ err_l1DR2_Click:
 
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4((l1ZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
+            GameOver4((lZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         Else
             sndPlay("upis.wav")
@@ -245,7 +245,7 @@ err_l1DR2_Click:
         l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4((l1ZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
+            GameOver4((lZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
         Else
             sndPlay("upis.wav")
             AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
@@ -298,7 +298,7 @@ err_l1DR3_Click:
 
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4((l1ZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
+            GameOver4((lZBIR.Text), lPlayer.Text, (l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         Else
             sndPlay("upis.wav")

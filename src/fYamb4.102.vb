@@ -82,7 +82,7 @@ Partial Public Class fYamb4
         BrPoteza -= 1
         If BrPoteza = 0 Then
             ' Odabir pobednika
-            GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
         Else
             sndPlay("upis.wav")
             ' The move is recorded before the dice and turn state below are cleared.
@@ -143,7 +143,7 @@ Err_Handler:
         BrPoteza -= 1
         If BrPoteza = 0 Then
             ' Odabir pobednika
-            GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
             ' On the last move nothing below runs, so the cell keeps whatever text it had.
             Exit Sub
         Else
@@ -263,7 +263,7 @@ Err_Handler:
         BrPoteza -= 1
         If BrPoteza = 0 Then
             ' Odabir pobednika
-            GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
         Else
             sndPlay("upis.wav")
             ' The move is recorded before the dice and turn state are cleared.
@@ -319,7 +319,7 @@ Err_Handler:
         BrPoteza -= 1
         If BrPoteza = 0 Then
             ' Odabir pobednika
-            GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
             ' On the last move the cell is left as it was.
             Exit Sub
         Else

@@ -76,7 +76,7 @@ Partial Public Class fYamb4
         ' reset.
         BrPoteza -= 1
 
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
 
         sndPlay("upis.wav")
 
@@ -146,7 +146,7 @@ err:
 
         BrPoteza -= 1
 
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
 
         sndPlay("upis.wav")
 
@@ -281,7 +281,7 @@ err:
 
         BrPoteza -= 1
 
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
 
         sndPlay("upis.wav")
 
@@ -346,7 +346,7 @@ err:
 
         BrPoteza -= 1
 
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
 
         sndPlay("upis.wav")
 

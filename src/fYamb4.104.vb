@@ -62,7 +62,7 @@ Partial Public Class fYamb4
         ' undo step is recorded and the turn is not handed over.
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         End If
         sndPlay("upis.wav")
@@ -116,7 +116,7 @@ Err___Renamed:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         End If
         sndPlay("upis.wav")
@@ -199,7 +199,7 @@ Err___Renamed:
         l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         End If
         sndPlay("upis.wav")
@@ -241,7 +241,7 @@ Err___Renamed:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         End If
         sndPlay("upis.wav")
@@ -316,7 +316,7 @@ Err___Renamed:
         l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         End If
         sndPlay("upis.wav")
@@ -358,7 +358,7 @@ Err___Renamed:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Exit Sub
         End If
         sndPlay("upis.wav")

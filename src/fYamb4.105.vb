@@ -53,7 +53,7 @@ Partial Public Class fYamb4
         BrPoteza -= 1
         ' On the last move the game ends here, before the move is logged and before the dice and
         ' turn are reset.
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         ' The move is logged after the totals change and before the dice and turn are reset.
         sndPlay("upis.wav") : AddPotez4(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         ' Throw counters go back to zero and both throw buttons are re-enabled for the next turn.
@@ -83,7 +83,7 @@ Partial Public Class fYamb4
 Err1:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav") : AddPotez4(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0 : cBacaj.Enabled = True : cBacaj1.Enabled = True
         Dirigovano = False : lDirigovana.Text = "Nema" : l1DRKenta.ForeColor = Color.Yellow
@@ -144,7 +144,7 @@ Err1:
         l1Zbir3.Text = CInt(l1Z3D.Text) + CInt(l1Z3S.Text) + CInt(l1Z3GD.Text) + CInt(l1Z3DG.Text) + CInt(l1Z3G.Text) + CInt(l1Z3R.Text) + CInt(l1Z3SN.Text) + CInt(l1Z3N.Text)
         l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
         BrPoteza -= 1
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav") : AddPotez4(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0 : cBacaj.Enabled = True : cBacaj1.Enabled = True
         Dirigovano = False : lDirigovana.Text = "Nema" : l1DRFul.ForeColor = Color.Yellow
@@ -168,7 +168,7 @@ Err1:
 Err1:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav") : AddPotez4(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0 : cBacaj.Enabled = True : cBacaj1.Enabled = True
         Dirigovano = False : lDirigovana.Text = "Nema" : l1DRFul.ForeColor = Color.Yellow
@@ -228,7 +228,7 @@ Err1:
         l1Zbir3.Text = CInt(l1Z3D.Text) + CInt(l1Z3S.Text) + CInt(l1Z3GD.Text) + CInt(l1Z3DG.Text) + CInt(l1Z3G.Text) + CInt(l1Z3R.Text) + CInt(l1Z3SN.Text) + CInt(l1Z3N.Text)
         l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
         BrPoteza -= 1
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav") : AddPotez4(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0 : cBacaj.Enabled = True : cBacaj1.Enabled = True
         Dirigovano = False : lDirigovana.Text = "Nema" : l1DRKare.ForeColor = Color.Yellow
@@ -252,7 +252,7 @@ Err1:
 Err1:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
-        If BrPoteza = 0 Then GameOver4(l1ZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav") : AddPotez4(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0 : cBacaj.Enabled = True : cBacaj1.Enabled = True
         Dirigovano = False : lDirigovana.Text = "Nema" : l1DRKare.ForeColor = Color.Yellow

@@ -32,7 +32,7 @@ Partial Public Class fYamb4
         ' board is reset.
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Return
         End If
         sndPlay("upis.wav")
@@ -81,7 +81,7 @@ Err_Handler:
         ' normal write, so the game cannot stall on a bad cell.
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then
-            GameOver4(CInt(l1ZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
+            GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Return
         End If
         sndPlay("upis.wav")

@@ -71,7 +71,7 @@ Partial Public Class fYamb4
         sndPlay("upis.wav")
 
         ' The undo entry is recorded after the totals change and before the dice are cleared.
-        mPonistiUpis.AddPotez4(Me, sender, lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        mPonistiUpis.AddPotez4(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0

@@ -530,7 +530,7 @@ Partial Public Class fYamb4
     ''' later closes. Once armed, answering No keeps the form open. Yes runs End, which stops the
     ''' whole program at once instead of letting this close finish.
     ''' </summary>
-    Private Sub fYamb4_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub fYamb4_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not bPitaj Then
             bPitaj = True
         Else
@@ -547,7 +547,7 @@ Partial Public Class fYamb4
     ''' Any error jumps to Err, which shows the message and restores the cursor. The steps after the
     ''' failing one are skipped, so later settings stay unapplied.
     ''' </summary>
-    Private Sub fYamb4_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub fYamb4_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo Err
         Cursor.Current = Cursors.WaitCursor
         ' The game-state flags are reset on every load, so each load starts from the same values.

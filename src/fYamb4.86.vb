@@ -150,7 +150,7 @@ Hendler:
             End If
         End If
 
-        l1GFul.Text = "0"
+        l1Gkare.Text = "0"
     End Sub
 
     Private Sub l1RKare_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles l1RKare.Click

@@ -4,6 +4,413 @@ Partial Public Class fYamb4
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Second player's five of a kind in the free column, as lSYamb_Click for the first player.
+    ''' The free column has no order rule.
+    ''' </summary>
+    Private Sub l1SYamb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles l1SYamb.Click
+        On Error GoTo L0
+        If pct2.Visible = False Then
+            MsgBox("Na redu je drugi igrač!", 48)
+            Return
+        End If
+        If Upisano Then
+            MsgBox("Već ste izvršili upis!", 48)
+            Return
+        End If
+        If l1SYamb.Text <> "" Then
+            MsgBox("Polje je popunjeno!", vbInformation)
+            Return
+        End If
+        If Najava = True Then
+            MsgBox("Polje je najavljeno!", vbInformation)
+            Return
+        End If
+        If Dirigovano = True Then
+            MsgBox("Polje je dirigovano!", vbInformation)
+            Return
+        End If
+        If (l1.Tag = "" Or l2.Tag = "" Or l3.Tag = "" Or l4.Tag = "" Or l5.Tag = "") Then
+            Dim msg As MsgBoxResult = MsgBox("Niste izabrali sve kockice! Upisati?", vbYesNo)
+            If msg = vbNo Then Exit Sub
+        End If
+        l1SYamb.Text = mDetermine1.ScoreYamb(l1.Tag, l2.Tag, l3.Tag, l4.Tag, l5.Tag)
+        SetColor(l1SYamb, "Yamb")
+        l1Z3S.Text = CInt(l1Z3S.Text) + CInt(l1SYamb.Text)
+        l1Zbir3.Text = CInt(l1Z3D.Text) + CInt(l1Z3S.Text) + CInt(l1Z3GD.Text) + CInt(l1Z3DG.Text) + CInt(l1Z3G.Text) + CInt(l1Z3R.Text) + CInt(l1Z3SN.Text) + CInt(l1Z3N.Text)
+        l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
+        BrPoteza -= 1
+        If BrPoteza = 0 Then
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            Exit Sub
+        Else
+            sndPlay("upis.wav")
+            AddPotez4(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
+            cBacaj.Enabled = True
+            cBacaj1.Enabled = True
+            Upisano = True
+            OcistiSvaPolja()
+            bVecSeMenja = True
+            pct2.Visible = False
+            pct1.Visible = True
+            lBacanje.Tag = ""
+            l1.Text = ""
+            l1.Tag = ""
+            l2.Text = ""
+            l2.Tag = ""
+            l3.Text = ""
+            l3.Tag = ""
+            l4.Text = ""
+            l4.Tag = ""
+            l5.Text = ""
+            l5.Tag = ""
+            lBacanje.Text = "0"
+            lNajava.Text = "Nema"
+            cIzaberi.Enabled = False
+            cIzaberi2.Enabled = False
+            l1.Image = Nothing
+            l2.Image = Nothing
+            l3.Image = Nothing
+            l4.Image = Nothing
+            l5.Image = Nothing
+            'izraziti uslov gde je ostalo najavljeno polje
+            If BrPoteza = 2 Then
+                If CheckDirigovana() Then
+                    pct1.Visible = False
+                    pct2.Visible = True
+                    MsgBox("Ponovo ste na potezu jer vam je ostalo jos jedno polje u najavi.", vbInformation)
+                    Return
+                End If
+            End If
+            'kraj
+        End If
+        Exit Sub
+L0:
+        MsgBox(Err.Description, vbCritical)
+        BrPoteza -= 1
+        If BrPoteza = 0 Then
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            Exit Sub
+        Else
+            sndPlay("upis.wav")
+            AddPotez4(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
+            cBacaj.Enabled = True
+            cBacaj1.Enabled = True
+            Upisano = True
+            OcistiSvaPolja()
+            bVecSeMenja = True
+            pct2.Visible = False
+            pct1.Visible = True
+            lBacanje.Tag = ""
+            l1.Text = ""
+            l1.Tag = ""
+            l2.Text = ""
+            l2.Tag = ""
+            l3.Text = ""
+            l3.Tag = ""
+            l4.Text = ""
+            l4.Tag = ""
+            l5.Text = ""
+            l5.Tag = ""
+            lBacanje.Text = "0"
+            lNajava.Text = "Nema"
+            cIzaberi.Enabled = False
+            cIzaberi2.Enabled = False
+            l1.Image = Nothing
+            l2.Image = Nothing
+            l3.Image = Nothing
+            l4.Image = Nothing
+            l5.Image = Nothing
+            'izraziti uslov gde je ostalo najavljeno polje
+            If BrPoteza = 2 Then
+                If CheckDirigovana() Then
+                    pct1.Visible = False
+                    pct2.Visible = True
+                    MsgBox("Ponovo ste na potezu jer vam je ostalo jos jedno polje u najavi.", vbInformation)
+                End If
+            End If
+            'kraj
+        End If
+        l1SYamb.Text = "0"
+    End Sub
+
+    ''' <summary>
+    ''' Second player's five of a kind in the up-down column, as lGDYamb_Click for the first
+    ''' player. It opens only once l1GDKare holds a value.
+    ''' </summary>
+    Private Sub l1GDYamb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles l1GDYamb.Click
+        On Error GoTo L0
+        If pct2.Visible = False Then
+            MsgBox("Na redu je drugi igrač!", 48)
+            Return
+        End If
+        If Upisano Then
+            MsgBox("Već ste izvršili upis!", 48)
+            Return
+        End If
+        If l1GDYamb.Text <> "" Then
+            MsgBox("Polje je popunjeno!", vbInformation)
+            Return
+        End If
+        If Najava = True Then
+            MsgBox("Polje je najavljeno!", vbInformation)
+            Return
+        End If
+        If Dirigovano = True Then
+            MsgBox("Polje je dirigovano!", vbInformation)
+            Return
+        End If
+        ' This column is filled in order, so this field opens only once l1GDKare has a value.
+        If l1GDKare.Text = "" Then
+            MsgBox("Polje nije na redu!", vbInformation)
+            Return
+        End If
+        If (l1.Tag = "" Or l2.Tag = "" Or l3.Tag = "" Or l4.Tag = "" Or l5.Tag = "") Then
+            Dim msg As MsgBoxResult = MsgBox("Niste izabrali sve kockice! Upisati?", vbYesNo)
+            If msg = vbNo Then Exit Sub
+        End If
+        l1GDYamb.Text = mDetermine1.ScoreYamb(l1.Tag, l2.Tag, l3.Tag, l4.Tag, l5.Tag)
+        SetColor(l1GDYamb, "Yamb")
+        l1Z3GD.Text = CInt(l1Z3GD.Text) + CInt(l1GDYamb.Text)
+        l1Zbir3.Text = CInt(l1Z3D.Text) + CInt(l1Z3S.Text) + CInt(l1Z3GD.Text) + CInt(l1Z3DG.Text) + CInt(l1Z3G.Text) + CInt(l1Z3R.Text) + CInt(l1Z3SN.Text) + CInt(l1Z3N.Text)
+        l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
+        BrPoteza -= 1
+        If BrPoteza = 0 Then
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            Exit Sub
+        Else
+            sndPlay("upis.wav")
+            AddPotez4(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
+            cBacaj.Enabled = True
+            cBacaj1.Enabled = True
+            Upisano = True
+            OcistiSvaPolja()
+            bVecSeMenja = True
+            pct2.Visible = False
+            pct1.Visible = True
+            lBacanje.Tag = ""
+            l1.Text = ""
+            l1.Tag = ""
+            l2.Text = ""
+            l2.Tag = ""
+            l3.Text = ""
+            l3.Tag = ""
+            l4.Text = ""
+            l4.Tag = ""
+            l5.Text = ""
+            l5.Tag = ""
+            lBacanje.Text = "0"
+            lNajava.Text = "Nema"
+            cIzaberi.Enabled = False
+            cIzaberi2.Enabled = False
+            l1.Image = Nothing
+            l2.Image = Nothing
+            l3.Image = Nothing
+            l4.Image = Nothing
+            l5.Image = Nothing
+            'izraziti uslov gde je ostalo najavljeno polje
+            If BrPoteza = 2 Then
+                If CheckDirigovana() Then
+                    pct1.Visible = False
+                    pct2.Visible = True
+                    MsgBox("Ponovo ste na potezu jer vam je ostalo jos jedno polje u najavi.", vbInformation)
+                    Return
+                End If
+            End If
+            'kraj
+        End If
+        Exit Sub
+L0:
+        MsgBox(Err.Description, vbCritical)
+        BrPoteza -= 1
+        If BrPoteza = 0 Then
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            Exit Sub
+        Else
+            sndPlay("upis.wav")
+            AddPotez4(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
+            cBacaj.Enabled = True
+            cBacaj1.Enabled = True
+            Upisano = True
+            OcistiSvaPolja()
+            bVecSeMenja = True
+            pct2.Visible = False
+            pct1.Visible = True
+            lBacanje.Tag = ""
+            l1.Text = ""
+            l1.Tag = ""
+            l2.Text = ""
+            l2.Tag = ""
+            l3.Text = ""
+            l3.Tag = ""
+            l4.Text = ""
+            l4.Tag = ""
+            l5.Text = ""
+            l5.Tag = ""
+            lBacanje.Text = "0"
+            lNajava.Text = "Nema"
+            cIzaberi.Enabled = False
+            cIzaberi2.Enabled = False
+            l1.Image = Nothing
+            l2.Image = Nothing
+            l3.Image = Nothing
+            l4.Image = Nothing
+            l5.Image = Nothing
+            'izraziti uslov gde je ostalo najavljeno polje
+            If BrPoteza = 2 Then
+                If CheckDirigovana() Then
+                    pct1.Visible = False
+                    pct2.Visible = True
+                    MsgBox("Ponovo ste na potezu jer vam je ostalo jos jedno polje u najavi.", vbInformation)
+                End If
+            End If
+            'kraj
+        End If
+        l1GDYamb.Text = "0"
+    End Sub
+
+    ''' <summary>
+    ''' Second player's five of a kind in the DG column, as lDGYamb_Click for the first
+    ''' player. Like it, this cell has no cell that must be filled first.
+    ''' </summary>
+    Private Sub l1DGYamb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles l1DGYamb.Click
+        On Error GoTo L0
+        If pct2.Visible = False Then
+            MsgBox("Na redu je drugi igrač!", 48)
+            Return
+        End If
+        If Upisano Then
+            MsgBox("Već ste izvršili upis!", 48)
+            Return
+        End If
+        If l1DGYamb.Text <> "" Then
+            MsgBox("Polje je popunjeno!", vbInformation)
+            Return
+        End If
+        If Najava = True Then
+            MsgBox("Polje je najavljeno!", vbInformation)
+            Return
+        End If
+        If Dirigovano = True Then
+            MsgBox("Polje je dirigovano!", vbInformation)
+            Return
+        End If
+        If (l1.Tag = "" Or l2.Tag = "" Or l3.Tag = "" Or l4.Tag = "" Or l5.Tag = "") Then
+            Dim msg As MsgBoxResult = MsgBox("Niste izabrali sve kockice! Upisati?", vbYesNo)
+            If msg = vbNo Then Exit Sub
+        End If
+        l1DGYamb.Text = mDetermine1.ScoreYamb(l1.Tag, l2.Tag, l3.Tag, l4.Tag, l5.Tag)
+        SetColor(l1DGYamb, "Yamb")
+        l1Z3DG.Text = CInt(l1Z3DG.Text) + CInt(l1DGYamb.Text)
+        l1Zbir3.Text = CInt(l1Z3D.Text) + CInt(l1Z3S.Text) + CInt(l1Z3GD.Text) + CInt(l1Z3DG.Text) + CInt(l1Z3G.Text) + CInt(l1Z3R.Text) + CInt(l1Z3SN.Text) + CInt(l1Z3N.Text)
+        l1ZBIR.Text = CInt(l1Zbir1.Text) + CInt(l1Zbir2.Text) + CInt(l1Zbir3.Text)
+        BrPoteza -= 1
+        If BrPoteza = 0 Then
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            Exit Sub
+        Else
+            sndPlay("upis.wav")
+            AddPotez4(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
+            cBacaj.Enabled = True
+            cBacaj1.Enabled = True
+            Upisano = True
+            OcistiSvaPolja()
+            bVecSeMenja = True
+            pct2.Visible = False
+            pct1.Visible = True
+            lBacanje.Tag = ""
+            l1.Text = ""
+            l1.Tag = ""
+            l2.Text = ""
+            l2.Tag = ""
+            l3.Text = ""
+            l3.Tag = ""
+            l4.Text = ""
+            l4.Tag = ""
+            l5.Text = ""
+            l5.Tag = ""
+            lBacanje.Text = "0"
+            lNajava.Text = "Nema"
+            cIzaberi.Enabled = False
+            cIzaberi2.Enabled = False
+            l1.Image = Nothing
+            l2.Image = Nothing
+            l3.Image = Nothing
+            l4.Image = Nothing
+            l5.Image = Nothing
+            'izraziti uslov gde je ostalo najavljeno polje
+            If BrPoteza = 2 Then
+                If CheckDirigovana() Then
+                    pct1.Visible = False
+                    pct2.Visible = True
+                    MsgBox("Ponovo ste na potezu jer vam je ostalo jos jedno polje u najavi.", vbInformation)
+                    Return
+                End If
+            End If
+            'kraj
+        End If
+        Exit Sub
+L0:
+        MsgBox(Err.Description, vbCritical)
+        BrPoteza -= 1
+        If BrPoteza = 0 Then
+            GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
+            Exit Sub
+        Else
+            sndPlay("upis.wav")
+            AddPotez4(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
+            cBacaj.Enabled = True
+            cBacaj1.Enabled = True
+            Upisano = True
+            OcistiSvaPolja()
+            bVecSeMenja = True
+            pct2.Visible = False
+            pct1.Visible = True
+            lBacanje.Tag = ""
+            l1.Text = ""
+            l1.Tag = ""
+            l2.Text = ""
+            l2.Tag = ""
+            l3.Text = ""
+            l3.Tag = ""
+            l4.Text = ""
+            l4.Tag = ""
+            l5.Text = ""
+            l5.Tag = ""
+            lBacanje.Text = "0"
+            lNajava.Text = "Nema"
+            cIzaberi.Enabled = False
+            cIzaberi2.Enabled = False
+            l1.Image = Nothing
+            l2.Image = Nothing
+            l3.Image = Nothing
+            l4.Image = Nothing
+            l5.Image = Nothing
+            'izraziti uslov gde je ostalo najavljeno polje
+            If BrPoteza = 2 Then
+                If CheckDirigovana() Then
+                    pct1.Visible = False
+                    pct2.Visible = True
+                    MsgBox("Ponovo ste na potezu jer vam je ostalo jos jedno polje u najavi.", vbInformation)
+                End If
+            End If
+            'kraj
+        End If
+        l1DGYamb.Text = "0"
+    End Sub
+
+    ''' <summary>
     ''' Entry handler for the second player's cell. The checks run in order: turn, one entry per
     ''' turn, empty cell, then announced or directed play blocking this column.
     ''' </summary>

@@ -2,6 +2,24 @@
 Partial Public Class fYamb4
     Inherits System.Windows.Forms.Form
 
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' disposing is True only when Dispose is called directly, not from the finalizer. Managed
+        ' objects such as the component container may only be released on that path, because
+        ' during finalization they may already be gone.
+        If disposing Then
+            ' components has no initializer, so it can still be Nothing here; calling Dispose on
+            ' it without this check would throw.
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        ' The base call runs whether or not disposing is set, so the Form always releases its own
+        ' window handle and child controls.
+        MyBase.Dispose(disposing)
+    End Sub
+
 #Region "Area"
     ''' <summary>
     ''' Components created with this container are disposed together with it. A component added
