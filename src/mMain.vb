@@ -152,7 +152,7 @@ L0:
         On Error GoTo L0
         Cursor.Current = Cursors.WaitCursor
         If iScore > iScore2 Then
-            MsgBox("Pobednci su " & sName & "!", MsgBoxStyle.Information)
+            MsgBox("Pobednici su " & sName & "!", MsgBoxStyle.Information)
         ElseIf iScore2 > iScore Then
             MsgBox("Pobednici su " & sName2 & "!", MsgBoxStyle.Information)
         Else
