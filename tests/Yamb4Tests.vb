@@ -120,6 +120,22 @@ Public Class Yamb4Tests
     End Sub
 
     <Fact>
+    Public Sub Team2KareErrorClosesItsOwnCell()
+        Dim f As fYamb4 = StartFromMain()
+        ThrowAndChoose(f, 1)
+        Click(f.lS1)
+        f.l1GYamb.Text = "0"
+        f.l1Z3G.Text = "x"
+        ThrowAndChoose(f, 2, "4")
+        Dim shown As List(Of String) = Dialogs.Answer(Sub() Click(f.l1Gkare))
+        Assert.Single(shown)
+        Assert.Equal("0", f.l1Gkare.Text)
+        Assert.Equal("", f.l1GFul.Text)
+        Assert.True(f.pct1.Visible)
+        CloseGame(f)
+    End Sub
+
+    <Fact>
     Public Sub DirectedCellEndingGameNamesTheHigherTeam()
         Dim f As fYamb4 = StartFromMain()
         mMain.BrPoteza = 2
