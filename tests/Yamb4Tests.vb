@@ -26,13 +26,13 @@ Public Class Yamb4Tests
     End Sub
 
     ''' <summary>
-    ''' One throw with team 1's button (cBacaj) or team 2's (cBacaj1): the click, then one tick of the
-    ''' dice timer and the stop tick. Five dice are kept and chosen for scoring. A face given
-    ''' replaces the thrown values, as if the throw had landed so.
+    ''' One throw with team 1's button (cBacaj1, under its name) or team 2's (cBacaj): the click,
+    ''' then one tick of the dice timer and the stop tick. Five dice are kept and chosen for
+    ''' scoring. A face given replaces the thrown values, as if the throw had landed so.
     ''' </summary>
     Private Shared Sub ThrowAndChoose(ByVal f As fYamb4, ByVal team As Integer, Optional ByVal face As String = Nothing)
-        Dim s As String = If(team = 1, "", "1")
-        Dim d As String = If(team = 1, "lB1", "lB2")
+        Dim s As String = If(team = 1, "1", "")
+        Dim d As String = If(team = 1, "lB2", "lB1")
         Click(Ctl(f, "cBacaj" & s))
         Tick(f, "tMain" & s & "_Tick")
         Tick(f, "tTick" & s & "_Tick")
@@ -40,7 +40,7 @@ Public Class Yamb4Tests
             If face IsNot Nothing Then Ctl(f, d & i).Tag = face
             Click(Ctl(f, d & i))
         Next
-        Click(If(team = 1, CType(f.cIzaberi, Control), f.cIzaberi2))
+        Click(If(team = 1, CType(f.cIzaberi2, Control), f.cIzaberi))
     End Sub
 
     Private Shared Function StartFromMain() As fYamb4
@@ -188,7 +188,7 @@ Public Class Yamb4Tests
         For Each name As String In {"lN1", "l1DR1", "lDGYamb", "lZ3N", "lZ3DG", "lZBIR", "l1Z3SN", "l1ZBIR", "lPlayer", "lPlayer2", "lBacanje"}
             Assert.Equal(Ctl(f, name).Text, Ctl(g, name).Text)
         Next
-        For Each name As String In {"l21", "l25", "l1", "l5", "lBacanje"}
+        For Each name As String In {"l11", "l15", "l1", "l5", "lBacanje"}
             Assert.Equal(Ctl(f, name).Tag, Ctl(g, name).Tag)
         Next
         Assert.Equal(221, mMain.BrPoteza)
