@@ -246,6 +246,8 @@ Public Class Yamb4Tests
         Assert.Equal(winner, shown(0))
         Assert.Contains("Ana i Bora - " & t1 & " je jedan od najboljih rezultata!", shown)
         Assert.Contains("Ceca i Dule - " & t2 & " je jedan od najboljih rezultata!", shown)
+        Assert.Equal(Math.Max(t1, t2), CInt(IxriDor.My.Settings("Naj4_1rez")))
+        Assert.Equal(Math.Min(t1, t2), CInt(IxriDor.My.Settings("Naj4_2rez")))
         Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(x) TypeOf x Is fHigh)
         For Each h As Form In Application.OpenForms.OfType(Of fHigh)().ToList()
             h.Close()
