@@ -136,6 +136,26 @@ Public Class Yamb4Tests
     End Sub
 
     <Fact>
+    Public Sub Team2AnnouncesThroughItsBoxAndDirectsTeam1()
+        Dim f As fYamb4 = StartFromMain()
+        ThrowAndChoose(f, 1)
+        Click(f.lS1)
+        ThrowAndChoose(f, 2, "5")
+        f.cboNajava1.SelectedItem = "Yamb"
+        Assert.Equal("Yamb", f.lNajava.Text)
+        Assert.Equal({"Polje je najavljeno!"}, Dialogs.Answer(Sub() Click(f.l1S1)))
+        Click(f.l1NYamb)
+        Assert.Equal("105", f.l1NYamb.Text)
+        Assert.Equal("D", f.lDRYamb.Text)
+        Assert.True(mMain.Dirigovano)
+        Assert.True(f.pct1.Visible)
+        ThrowAndChoose(f, 1)
+        Assert.Equal({"Polje je dirigovano!"}, Dialogs.Answer(Sub() Click(f.lS2)))
+        mMain.Dirigovano = False
+        CloseGame(f)
+    End Sub
+
+    <Fact>
     Public Sub DirectedCellEndingGameNamesTheHigherTeam()
         Dim f As fYamb4 = StartFromMain()
         mMain.BrPoteza = 2
