@@ -9,6 +9,7 @@ Imports IxriDor
 ''' .x4y game, and a whole game played through to the winner and the high-score table.
 ''' </summary>
 Public Class Yamb4Tests
+    Inherits FormTests
     Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase
     Private Shared ReadOnly Rows As String() = {"1", "2", "3", "4", "5", "6", "Max", "Min", "2para", "Triling", "Kenta", "Ful", "Kare", "Yamb"}
 
