@@ -34,7 +34,7 @@ Partial Public Class fYamb1
             Exit Sub
         End If
 
-        If SlNajava = True And lSN1.Text <> "" Then
+        If lSN1.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If

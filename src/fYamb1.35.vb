@@ -33,7 +33,7 @@ Partial Public Class fYamb1
             Exit Sub
         End If
 
-        If SlNajava = True And lSN2.Text <> "" Then
+        If lSN2.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -181,7 +181,7 @@ ErrorHandler:
             Exit Sub
         End If
 
-        If SlNajava = True And lSN3.Text <> "" Then
+        If lSN3.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If

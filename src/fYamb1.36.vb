@@ -30,8 +30,8 @@ Partial Class fYamb1
                 Exit Sub
             End If
 
-            ' The filled-cell check applies only when the column was announced.
-            If SlNajava = True And lSN4.Text <> "" Then
+            ' A filled cell is refused whether or not the column was announced.
+            If lSN4.Text <> "" Then
                 MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -180,7 +180,7 @@ onError:    MsgBox(Err.Description, MsgBoxStyle.Critical)
                 Exit Sub
             End If
 
-            If SlNajava = True And lSN5.Text <> "" Then
+            If lSN5.Text <> "" Then
                 MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
                 Exit Sub
             End If

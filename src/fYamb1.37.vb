@@ -35,7 +35,7 @@ Partial Public Class fYamb1
             Exit Sub
         End If
 
-        If SlNajava = True And lSN6.Text <> "" Then
+        If lSN6.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If

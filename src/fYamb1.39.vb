@@ -192,7 +192,7 @@ Err_Handler:
         ElseIf SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True And lSN2para.Text <> "" Then
+        ElseIf lSN2para.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         ElseIf l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then

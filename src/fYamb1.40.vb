@@ -18,11 +18,11 @@ Partial Public Class fYamb1
         If RightButton = True Then RightButton = False : Exit Sub
         If Najava = True Then MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
         ' Without an announcement, the column accepts an entry only while lBacanje shows "1". The
-        ' filled-box check below runs only when SlNajava is True.
+        ' filled-box check below runs in both cases.
         If SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True And lSNTriling.Text <> "" Then
+        ElseIf lSNTriling.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         ElseIf l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then
@@ -87,7 +87,7 @@ Err:
         If SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True And lSNKenta.Text <> "" Then
+        ElseIf lSNKenta.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         ElseIf l1.Tag = "" Or l2.Tag = "" Or l3.Tag = "" Or l4.Tag = "" Or l5.Tag = "" Then
@@ -139,7 +139,7 @@ Err:
         If SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True And lSNFul.Text <> "" Then
+        ElseIf lSNFul.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         ElseIf l1.Tag = "" Or l2.Tag = "" Or l3.Tag = "" Or l4.Tag = "" Or l5.Tag = "" Then
@@ -190,7 +190,7 @@ Err:
         If SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True And lSNKare.Text <> "" Then
+        ElseIf lSNKare.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         ElseIf l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then

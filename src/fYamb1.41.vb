@@ -30,7 +30,7 @@ Partial Public Class fYamb1
 					If SlNajava = False And lBacanje.Text <> "1" Then
 						MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
 					Else
-						If SlNajava = True And lSNYamb.Text <> "" Then
+						If lSNYamb.Text <> "" Then
 							MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
 						Else
 							' An unset MsgBoxResult is 0, which never equals No. When no Tag is

@@ -267,12 +267,12 @@ err1:
             MsgBox("Drugo polje je najavljeno!", MsgBoxStyle.Information)
             Exit Sub
         End If
-        ' Without a column announcement, this cell can only be scored on the first throw. With
-        ' one, it must still be empty.
+        ' Without a column announcement, this cell can only be scored on the first throw. Either
+        ' way, it must still be empty.
         If SlNajava = False And lBacanje.Text <> "1" Then
             MsgBox("Kolona nije najavljena!", MsgBoxStyle.Information)
             Exit Sub
-        ElseIf SlNajava = True Then
+        Else
             If lSNMax.Text <> "" Then
                 MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
                 Exit Sub

@@ -149,8 +149,8 @@ greska:
             Exit Sub
         End If
 
-        ' The filled-field check applies only while SlNajava is set.
-        If SlNajava = True And lSNMin.Text <> "" Then
+        ' A filled field is refused whether or not SlNajava is set.
+        If lSNMin.Text <> "" Then
             MsgBox("Polje je popunjeno!", MsgBoxStyle.Information)
             Exit Sub
         End If
