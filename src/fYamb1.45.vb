@@ -518,7 +518,8 @@ Error_Handler:
             End If
         End If
 
-        cdbSave.ShowDialog(Me)
+        ' A cancelled dialog ends the save; FileName still holds the last path after Cancel.
+        If cdbSave.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         mLoadSave.sIniPath = "" : mLoadSave.sIniPath = cdbSave.FileName
         ' An empty file name ends the save before anything on disk is touched.
         If mLoadSave.sIniPath = "" Then Exit Sub
@@ -538,8 +539,8 @@ Error_Handler:
 
     Private Sub mnuLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLoad.Click
         On Error GoTo Error_Handler
-        ' The dialog result is not checked; only an empty FileName ends the load.
-        cdbOpen.ShowDialog(Me)
+        ' A cancelled dialog ends the load, as does an empty FileName.
+        If cdbOpen.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         mLoadSave.sIniPath = cdbOpen.FileName
         If mLoadSave.sIniPath = "" Then Exit Sub
         Dim fMain As fYamb1 = Me : mLoadSave.LoadGame(fMain)

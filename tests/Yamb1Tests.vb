@@ -55,6 +55,35 @@ Public Class Yamb1Tests
         Return shown
     End Function
 
+    ''' <summary>
+    ''' Runs a menu command that shows a file dialog and presses the dialog's Save/Open button, or
+    ''' Cancel; message boxes after it get their first button. Returns what was shown, in order.
+    ''' </summary>
+    Private Shared Function FileDialog(ByVal item As ToolStripMenuItem, ByVal accept As Boolean) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).ToList()
+                                   Dim buttons As List(Of Button) = AllControls(d).OfType(Of Button)().ToList()
+                                   If d.GetType().Name = "MessageBoxForm" Then
+                                       shown.Add(CStr(d.GetType().GetField("msgbox_text", Flags).GetValue(d)))
+                                       buttons.First().PerformClick()
+                                   Else
+                                       shown.Add("file dialog")
+                                       buttons.First(Function(b) If(accept, {"Save", "Open"}, {"Cancel"}).Contains(b.Text.Replace("&", ""))).PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        item.PerformClick()
+        t.Dispose()
+        Return shown
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
     Private Shared Sub Pump(ByVal ms As Integer)
         Dim stopAt As Date = Now.AddMilliseconds(ms)
         Do While Now < stopAt
@@ -69,7 +98,7 @@ Public Class Yamb1Tests
         Dialogs.Answer(Sub() menu.Show())
         Dim handler As MethodInfo = GetType(fMain).GetMethod("c1igrac_Click", Flags)
         Dim shown As List(Of String) = Dialogs.Answer(Sub() handler.Invoke(menu, {menu, EventArgs.Empty}), "Ana")
-        Dim board As fYamb1 = Application.OpenForms.OfType(Of fYamb1)().Single()
+        Dim board As fYamb1 = Application.OpenForms.OfType(Of fYamb1)().Last()
         Assert.Equal({"Unesite ime igrača"}, shown)
         Assert.Equal("Ana", board.lPlayer.Text)
         Assert.Equal(112, mMain.BrPoteza)
@@ -240,11 +269,12 @@ Public Class Yamb1Tests
         Dice(f, "1", "") : RightClick(f, "lNYamb")
         Dice(f, "2", "4,4,4,4")
         f.lPlayer.Text = "Ana"
+        File.Delete(path)
         f.cdbSave.FileName = path
-        Assert.Equal({"fileDialog", "Igra je snimljena."}, Dialogs.Answer(Sub() f.mnuSave.PerformClick()).Select(Function(s) If(s.StartsWith("Igra"), s, "fileDialog")))
+        Assert.Equal({"file dialog", "Igra je snimljena."}, FileDialog(f.mnuSave, True))
         Dim g As fYamb1 = NewBoard()
         g.cdbOpen.FileName = path
-        Dialogs.Answer(Sub() g.mnuLoad.PerformClick())
+        Assert.Equal({"file dialog", "Igra je učitana."}, FileDialog(g.mnuLoad, True))
         For Each c As Control In f.Panel1.Controls
             Assert.Equal(c.Name & "=" & c.Text, c.Name & "=" & g.Panel1.Controls(c.Name).Text)
         Next
@@ -253,6 +283,24 @@ Public Class Yamb1Tests
         Assert.Equal(path, mMain.sPathIgre)
         mMain.Najava = False
         CloseBoard(f) : CloseBoard(g)
+        File.Delete(path)
+    End Sub
+
+    <Fact>
+    Public Sub CancelledFileDialogNeitherSavesNorLoads()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "yamb1cancel.x1y")
+        File.Delete(path)
+        Dim f As fYamb1 = NewBoard()
+        f.cdbSave.FileName = path
+        Assert.Equal({"file dialog"}, FileDialog(f.mnuSave, False))
+        Assert.False(File.Exists(path))
+        File.WriteAllText(path, "[Other]" & vbCrLf & "BrPoteza=50" & vbCrLf)
+        Dice(f, "1", "1,1,3,5,1") : Click(f, "lD1")
+        f.cdbOpen.FileName = path
+        Assert.Equal({"file dialog"}, FileDialog(f.mnuLoad, False))
+        Assert.Equal(111, mMain.BrPoteza)
+        Assert.Equal("3", f.lD1.Text)
+        CloseBoard(f)
         File.Delete(path)
     End Sub
 
