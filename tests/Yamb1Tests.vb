@@ -380,14 +380,22 @@ Public Class Yamb1Tests
         order.AddRange(down.Reverse().Select(Function(r) "lG" & r))
         order.AddRange({"1", "2", "3", "4", "5", "6", "Max", "Yamb", "Kare", "Ful", "Kenta", "Triling", "2para", "Min"}.Select(Function(r) "lDG" & r))
         order.AddRange({"Max", "6", "5", "4", "3", "2", "1", "Min", "2para", "Triling", "Kenta", "Ful", "Kare", "Yamb"}.Select(Function(r) "lGD" & r))
+        ' Each row gets the same dice in every column: rows 1-6 score 5 x face (105, +30 bonus),
+        ' Max 30 and Min 6 give (30 - 6) x 5 = 120 (+30), and the hands give 36+42+60+76+94+95 = 403.
+        Dim chosen As New Dictionary(Of String, String) From {{"Max", "6,6,6,6,6"}, {"Min", "1,1,1,1,2"}, {"2para", "3,3,5,5,1"},
+            {"Triling", "4,4,4,1,2"}, {"Kenta", "1,2,3,4,5"}, {"Ful", "2,2,2,5,5"}, {"Kare", "6,6,6,6,1"}, {"Yamb", "3,3,3,3,3"}}
+        For Each n As String In {"1", "2", "3", "4", "5", "6"}
+            chosen(n) = String.Join(",", Enumerable.Repeat(n, 5))
+        Next
         Dim shown As New List(Of String)
         For Each name As String In order
-            Dice(f, "1", "6,6,6,6,6")
+            Dice(f, "1", chosen(name.Substring(1).TrimStart("D"c, "S"c, "G"c, "R"c, "N"c)))
             shown.AddRange(Click(f, name))
             Assert.NotEqual("", Cell(f, name).Text)
         Next
         Assert.Equal({"Kraj igre!"}, shown)
         Assert.Equal(0, mMain.BrPoteza)
+        Assert.Equal({"1080", "1200", "3224", "5504"}, {f.lZbir1.Text, f.lZbir2.Text, f.lZbir3.Text, f.lZBIR.Text})
         Dim score As String = f.lZBIR.Text
         shown = Dialogs.Answer(Sub() Pump(2500))
         Assert.Equal({"Cela igra - " & score & " je jedan od najboljih rezultata!"}, shown)
