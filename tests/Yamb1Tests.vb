@@ -6,7 +6,7 @@ Imports IxriDor
 ''' <summary>
 ''' The one-player game (fYamb1) as a user plays it: the board is created and shown as fMain does,
 ''' dice are set the way a throw and a keep leave them, and cells are clicked through their own
-''' handlers. Dialogs are answered by Dialogs.Answer.
+''' handlers. Dialogs are answered by Dialogs.Answer, file dialogs by FileDialog below.
 ''' </summary>
 Public Class Yamb1Tests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
