@@ -397,7 +397,12 @@ Public Class Yamb1Tests
         Assert.Equal(0, mMain.BrPoteza)
         Assert.Equal({"1080", "1200", "3224", "5504"}, {f.lZbir1.Text, f.lZbir2.Text, f.lZbir3.Text, f.lZBIR.Text})
         Dim score As String = f.lZBIR.Text
-        shown = Dialogs.Answer(Sub() Pump(2500))
+        ' The game-over timer's tick is run here directly, as the timer would run it: a closed
+        ' two- or four-player board left from another test still ticks and could take the flag.
+        Assert.True(f.tGameOver.Enabled)
+        Dim tick As MethodInfo = GetType(fYamb1).GetMethod("tGameOver_Tick", Flags)
+        shown = Dialogs.Answer(Sub() tick.Invoke(f, {f.tGameOver, EventArgs.Empty}))
+        Assert.False(f.tGameOver.Enabled)
         Assert.Equal({"Cela igra - " & score & " je jedan od najboljih rezultata!"}, shown)
         Dim high As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Name = "fHigh")
         Assert.NotNull(high)
