@@ -47,7 +47,8 @@ hError:
 
         On Error GoTo hError
 
-        cdbOpen.ShowDialog(Me)
+        ' A cancelled dialog exits without loading; FileName still holds the last path after Cancel.
+        If cdbOpen.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         sIniPath = cdbOpen.FileName
         ' An empty file name exits without loading.
         If sIniPath = "" Then Exit Sub
@@ -90,7 +91,7 @@ hError:
             End If
         End If
 
-        cdbSave.ShowDialog(Me)
+        If cdbSave.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
         sIniPath = ""
         sIniPath = cdbSave.FileName

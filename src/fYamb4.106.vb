@@ -305,7 +305,8 @@ Err_Handler:
             End If
         End If
 
-        cdbSave.ShowDialog(Me)
+        ' A cancelled dialog writes nothing; FileName still holds the last path after Cancel.
+        If cdbSave.ShowDialog(Me) <> DialogResult.OK Then Return
         sIniPath = ""
         sIniPath = cdbSave.FileName
         ' An empty file name means no file was chosen, so nothing is written.
@@ -332,7 +333,7 @@ Err_Handler:
     Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         On Error GoTo Err_Handler
 
-        cdbOpen.ShowDialog(Me)
+        If cdbOpen.ShowDialog(Me) <> DialogResult.OK Then Return
         sIniPath = cdbOpen.FileName
         ' An empty file name means nothing was chosen, and the current game stays as it is.
         If sIniPath = "" Then Return

@@ -9,6 +9,7 @@ Imports IxriDor
 ''' handlers. Dialogs are answered by Dialogs.Answer, file dialogs by FileDialog below.
 ''' </summary>
 Public Class Yamb1Tests
+    Inherits FormTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
     Private Shared Function NewBoard() As fYamb1
@@ -59,7 +60,7 @@ Public Class Yamb1Tests
     ''' Runs a menu command that shows a file dialog and presses the dialog's Save/Open button, or
     ''' Cancel; message boxes after it get their first button. Returns what was shown, in order.
     ''' </summary>
-    Private Shared Function FileDialog(ByVal item As ToolStripMenuItem, ByVal accept As Boolean) As List(Of String)
+    Friend Shared Function FileDialog(ByVal item As ToolStripMenuItem, ByVal accept As Boolean) As List(Of String)
         Dim shown As New List(Of String)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
