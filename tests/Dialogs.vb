@@ -30,6 +30,14 @@ Friend Module Dialogs
         Return shown
     End Function
 
+    ''' <summary>Lets the form timers run for the given time, as the program's message loop does.</summary>
+    Public Sub Pump(ByVal ms As Integer)
+        Dim stopAt As Date = Now.AddMilliseconds(ms)
+        Do While Now < stopAt
+            Application.DoEvents()
+        Loop
+    End Sub
+
     Private Sub AnswerForm(ByVal f As Form, ByVal shown As List(Of String), ByVal queue As Queue(Of String))
         Dim reply As String = If(queue.Count > 0, queue.Dequeue(), Nothing)
         Dim buttons As List(Of Button) = f.Controls.OfType(Of Button)().ToList()

@@ -242,10 +242,7 @@ Public Class SharedPartsTests
         Dim dice As Label() = {g.lB1, g.lB2, g.lB3, g.lB4, g.lB5, g.lB6}
         Dialogs.Answer(Sub()
                            g.cBacaj.PerformClick()
-                           Dim stopAt As Date = Now.AddSeconds(3)
-                           Do While Now < stopAt
-                               Application.DoEvents()
-                           Loop
+                           Pump(3000)
                        End Sub)
         Assert.Equal("custom", IxriDor.My.Settings.kockice)
         Assert.All(dice, Sub(d) Assert.Equal(40 + CInt(d.Tag), d.Image.Width))

@@ -32,21 +32,14 @@ Public Class StartTests
         Dim throwButton As Button = CType(formType.GetProperty("cBacaj", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f), Button)
         Dialogs.Answer(Sub()
                            throwButton.PerformClick()
-                           Dim stopAt As Date = Now.AddSeconds(5)
-                           Do While Now < stopAt
-                               Application.DoEvents()
-                           Loop
+                           Pump(5000)
                        End Sub)
         Dim dice As Label() = (From n In {"1", "2", "3", "4", "5", "6"}
                                Select CType(formType.GetProperty(dicePrefix & n, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(f), Label)).ToArray()
         Assert.True(f.Visible)
         Assert.All(dice, Sub(d) Assert.NotNull(d.Image))
-        bPitajOff()
-        f.Close()
-    End Sub
-
-    Private Sub bPitajOff()
         IxriDor.mMain.bPitaj = False
+        f.Close()
     End Sub
 
     <Fact>

@@ -85,13 +85,6 @@ Public Class Yamb1Tests
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
-    Private Shared Sub Pump(ByVal ms As Integer)
-        Dim stopAt As Date = Now.AddMilliseconds(ms)
-        Do While Now < stopAt
-            Application.DoEvents()
-        Loop
-    End Sub
-
     <Fact>
     Public Sub OnePlayerButtonOpensBoardWithTypedName()
         IxriDor.My.Settings.bZvuk = False : IxriDor.My.Settings.bMuzika = False

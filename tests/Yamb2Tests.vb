@@ -18,13 +18,6 @@ Public Class Yamb2Tests
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    Private Shared Sub Pump(ByVal seconds As Double)
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do While Now < stopAt
-            Application.DoEvents()
-        Loop
-    End Sub
-
     Private Shared Function OpenGame() As fYamb2
         IxriDor.My.Settings.bZvuk = False
         IxriDor.My.Settings.bScreens = False
@@ -75,7 +68,7 @@ Public Class Yamb2Tests
         Dim f As fYamb2 = Application.OpenForms.OfType(Of fYamb2)().Single()
         shown = Dialogs.Answer(Sub()
                                    f.cBacaj.PerformClick()
-                                   Pump(1.5)
+                                   Pump(1500)
                                    For Each d In {f.lB1, f.lB2, f.lB3, f.lB4, f.lB5}
                                        ClickOn(d)
                                    Next
@@ -93,7 +86,7 @@ Public Class Yamb2Tests
         Dim f As fYamb2 = OpenGame()
         CloseGame(f)
         mMain.bGameOver = True
-        Dialogs.Answer(Sub() Pump(2))
+        Dialogs.Answer(Sub() Pump(2000))
         Assert.True(mMain.bGameOver)
         Assert.Empty(Application.OpenForms.OfType(Of fHigh)())
         mMain.bGameOver = False
@@ -155,7 +148,7 @@ Public Class Yamb2Tests
         mMain.BrPoteza = 1
         Dim shown = Dialogs.Answer(Sub()
                                        ClickOn(f.lD1)
-                                       Pump(2)
+                                       Pump(2000)
                                    End Sub)
         Assert.Equal("Pobednik je Ana!", shown.First())
         Assert.Contains("Ana - 900002 je jedan od najboljih rezultata!", shown)
