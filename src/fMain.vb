@@ -156,7 +156,7 @@ errorHandler:
         If Dir(AppPath() & "\screens", vbNormal) = "" Then MkDir(AppPath() & "\screens")
 
         'na greski snimi x1y aktivaciju windowsa
-        On Error GoTo errorHandler
+        On Error Resume Next
         With New IxriDor.Org.Mentalis.Utilities.FileAssociation()
             .Extension = ".x1y"
             .ContentType = "application/IxriDor"
@@ -193,6 +193,7 @@ errorHandler:
         End With
 
         'analzira komandnu liniju
+        On Error GoTo errorHandler
         Dim s, s1, s2 As String  'ceo string, string1 do znaka '=', string2 posle znaka '='
         Dim i As Integer
         Dim sex As String
@@ -216,7 +217,7 @@ errorHandler:
 
             ' Takes the last three characters as the save type, e.g. "C:\igre\partija.x2y" gives
             ' "x2y". A path under three characters makes Mid raise, which jumps to errorHandler.
-            sex = Mid(s1, Len(s1) - 2, 3)
+            sex = LCase(Mid(s1, Len(s1) - 2, 3))
             Select Case sex
                 Case "x1y"
                     Dim f As New fYamb1
