@@ -468,7 +468,7 @@ L0:
         sndPlay("upis.wav")
 
         ' KOMENTAR : Idemo sledeci potez
-        AddPotez1(Me, sender, lZG, lZbir2, lZBIR, True, True, Nothing, Nothing, lZG.Text, False)
+        AddPotez1(Me, sender, lZ2G, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2G.Text, False)
 
         ' KOMENTAR : Iskorisceno bacanje
         lBacanje.Text = 0
@@ -492,7 +492,7 @@ L0:
         sndPlay("upis.wav")
 
         ' KOMENTAR : Idemo sledeci potez
-        AddPotez1(Me, sender, lZG, lZbir2, lZBIR, True, True, Nothing, Nothing, lZG.Text, False)
+        AddPotez1(Me, sender, lZ2G, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2G.Text, False)
 
         ' KOMENTAR : Iskorisceno bacanje
         lBacanje.Text = 0
