@@ -94,7 +94,7 @@ ndg:    lZbir2.Text = CInt(lZ2D.Text) + CInt(lZ2S.Text) + CInt(lZ2GD.Text) + CIn
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez1(Me, sender, lZG, lZbir2, lZBIR, True, True, Nothing, Nothing, lZG.Text, False)
+        AddPotez1(Me, sender, lZ2G, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2G.Text, False)
         lBacanje.Text = 0 : cBacaj.Enabled = True : Upisano = True
 
         OcistiSvaPolja()
@@ -103,7 +103,7 @@ gMsg:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez1(Me, sender, lZG, lZbir2, lZBIR, True, True, Nothing, Nothing, lZG.Text, False)
+        AddPotez1(Me, sender, lZ2G, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2G.Text, False)
         lBacanje.Text = 0 : cBacaj.Enabled = True : Upisano = True
 
         OcistiSvaPolja()
