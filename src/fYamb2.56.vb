@@ -85,6 +85,8 @@ err:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+        sndPlay("upis.wav")
+        Call mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -158,7 +160,7 @@ err:
         Call OcistiSvaPolja()
         pct2.Visible = False : pct1.Visible = True
         Exit Sub
-' Unlike the threes handler, this error path also plays the sound and records the move before the
+' As in the threes handler, this error path also plays the sound and records the move before the
 ' turn passes.
 err:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
