@@ -24,7 +24,9 @@ Partial Public Class fYamb4
             Else
                 MsgBox("Ne možete najaviti jer polje je dirigovano!", _
                     MsgBoxStyle.Exclamation)
+                mMain.bVecSeMenja = True
                 cboNajava.Text = "Nema"
+                mMain.bVecSeMenja = False
             End If
             ' Leaving here also skips the recording block, so this call does not touch lNajava and
             ' Najava.
@@ -290,7 +292,9 @@ Partial Public Class fYamb4
             Else
                 MsgBox("Ne možete najaviti jer polje je dirigovano!", _
                     MsgBoxStyle.Exclamation)
+                mMain.bVecSeMenja = True
                 cboNajava1.Text = "Nema"
+                mMain.bVecSeMenja = False
             End If
             ' This exit skips the recording block, so lNajava and Najava keep their values from
             ' before this call.
