@@ -89,6 +89,7 @@ L0:
         If My.Settings("bZvuk") = False Then
             Exit Sub
         End If
+L1:
         sndPing = Nothing
         sndPing = New SoundPlayer(AppPath() & "\" & sndSong)
         ' SoundPlayer.Play returns immediately and plays the sound on another thread.
@@ -98,12 +99,10 @@ L0:
 ' After a failure, one more attempt is made with a new player.
 L0:
         i += 1
-        If i >= 3 Then
+        If i >= 2 Then
             Exit Sub
         End If
-        sndPing = Nothing
-        sndPing = New SoundPlayer(AppPath() & "\" & sndSong)
-        sndPing.Play()
+        Resume L1
     End Sub
 
     ''' <summary>
