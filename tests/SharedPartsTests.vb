@@ -125,10 +125,12 @@ Public Class SharedPartsTests
         f.Close()
     End Sub
 
-    <Fact>
-    Public Sub CommandLineOpenSetsGamePathAndMainMenuStaysReachable()
+    <Theory>
+    <InlineData(".x1y")>
+    <InlineData(".X1Y")>
+    Public Sub CommandLineOpenSetsGamePathAndMainMenuStaysReachable(ByVal extension As String)
         IxriDor.My.Settings.bZvuk = False
-        Dim igra As String = Path.Combine(Path.GetTempPath(), "komandna" & Guid.NewGuid().ToString("N") & ".x1y")
+        Dim igra As String = Path.Combine(Path.GetTempPath(), "komandna" & Guid.NewGuid().ToString("N") & extension)
         File.WriteAllText(igra, "")
         GetType(IxriDor.fMain).GetField("bArgumentiProcitani", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, False)
         GetType(Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Skriveno).SetValue(IxriDor.My.MyProject.Application, New ReadOnlyCollection(Of String)({igra}))

@@ -254,6 +254,25 @@ Public Class Yamb1Tests
         CloseBoard(f)
     End Sub
 
+    <Theory>
+    <InlineData("lGMax", "lGMin", "8", "6,6,6,6,6", "96")>
+    <InlineData("lGMin", "lGMax", "30", "1,1,1,1,2", "102")>
+    Public Sub UndoOfMaxMinInGColumnTakesScoreOffMaxMinRow(ByVal name As String, ByVal other As String, ByVal otherValue As String, ByVal chosen As String, ByVal score As String)
+        Dim f As fYamb1 = NewBoard()
+        Cell(f, other).Text = otherValue : f.lG1.Text = "3" : f.lG2para.Text = "10"
+        f.lZG.Text = "40" : f.lZbir1.Text = "40" : f.lZBIR.Text = "40"
+        Dice(f, "2", chosen)
+        Click(f, name)
+        Assert.Equal(score, f.lZ2G.Text)
+        Pump(300)
+        Assert.Equal({"Upis je poništen."}, Dialogs.Answer(Sub() f.mnuUndo.PerformClick()))
+        Assert.Equal("", Cell(f, name).Text)
+        Assert.Equal("0", f.lZ2G.Text)
+        Assert.Equal("40", f.lZG.Text)
+        Assert.Equal("40", f.lZBIR.Text)
+        CloseBoard(f)
+    End Sub
+
     <Fact>
     Public Sub SaveThenLoadGivesSameBoard()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "yamb1test.x1y")

@@ -152,6 +152,10 @@ Public Class Yamb4Tests
         Assert.True(f.pct1.Visible)
         ThrowAndChoose(f, 1)
         Assert.Equal({"Polje je dirigovano!"}, Dialogs.Answer(Sub() Click(f.lS2)))
+        For Each row As String In {"1", "2"}
+            Assert.Equal({"Ne možete najaviti jer polje je dirigovano!"}, Dialogs.Answer(Sub() f.cboNajava.SelectedItem = row))
+            Assert.Equal("Nema", f.cboNajava.Text)
+        Next
         mMain.Dirigovano = False
         CloseGame(f)
     End Sub
