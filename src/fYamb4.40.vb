@@ -100,14 +100,18 @@ Partial Public Class fYamb4
         l4.Image = Nothing
         l5.Image = Nothing
         Exit Sub
-' On an error the move still counts and the turn still passes. In this handler no sound plays and
-' no undo entry is recorded.
+' On an error the move still counts, the sound plays, an undo entry is recorded and the turn
+' passes.
 lbErr1:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
 
         BrPoteza = BrPoteza - 1
 
         If BrPoteza = 0 Then GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
+
+        sndPlay("upis.wav")
+
+        mPonistiUpis.AddPotez4(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -216,7 +220,7 @@ lbErr1:
         l4.Image = Nothing
         l5.Image = Nothing
         Exit Sub
-' Unlike the error path above, this one plays the sound and records an undo entry before setting
+' As in the error path above, this one plays the sound and records an undo entry before setting
 ' the cell to "0".
 lbErr1:
         MsgBox(Err.Description, MsgBoxStyle.Critical)
