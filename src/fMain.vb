@@ -20,15 +20,15 @@ Public Class fMain
 
         Call sndPlay("click.wav")
 
-        Dim sex As String
+        Dim sIme As String
 
-        sex = My.Settings.Player1
+        sIme = My.Settings.Player1
         ' Only solo mode falls back to a default name; the two- and four-player prompts may start
         ' empty.
-        If sex = "" Then sex = "Player"
+        If sIme = "" Then sIme = "Player"
 
         Dim Player1 As String
-        Player1 = InputBox("Unesite ime igrača", "WeldeRio Yamb", sex)
+        Player1 = InputBox("Unesite ime igrača", "WeldeRio Yamb", sIme)
         ' InputBox returns "" on Cancel, so an empty name or Cancel opens no game.
         If Player1 = "" Then Exit Sub
         My.Settings.Player1 = Player1
@@ -57,17 +57,17 @@ errorHandler:
 
         Call sndPlay("click.wav")
 
-        Dim sex As String
+        Dim sIme As String
 
-        sex = My.Settings.Player1
+        sIme = My.Settings.Player1
         Dim Player1 As String
-        Player1 = InputBox("Unesite ime prvog igrača", "WeldeRio Yamb", sex)
+        Player1 = InputBox("Unesite ime prvog igrača", "WeldeRio Yamb", sIme)
         If Player1 = "" Then Exit Sub
         My.Settings.Player1 = Player1
 
-        sex = My.Settings.Player2
+        sIme = My.Settings.Player2
         Dim Player2 As String
-        Player2 = InputBox("Unesite ime drugog igrača", "WeldeRio Yamb", sex)
+        Player2 = InputBox("Unesite ime drugog igrača", "WeldeRio Yamb", sIme)
         ' Cancelling here leaves Player1 already changed; with SaveMySettingsOnExit set it is
         ' still saved on exit.
         If Player2 = "" Then Exit Sub
@@ -109,18 +109,18 @@ errorHandler:
 
         Call sndPlay("click.wav")
 
-        Dim sex As String
+        Dim sIme As String
 
-        sex = My.Settings.Player1
+        sIme = My.Settings.Player1
         Dim Player1 As String
         ' In pairs mode each prompt holds the names of one pair as a single string.
-        Player1 = InputBox("Unesite imena prvog i drugog igrača", "WeldeRio Yamb", sex)
+        Player1 = InputBox("Unesite imena prvog i drugog igrača", "WeldeRio Yamb", sIme)
         If Player1 = "" Then Exit Sub
         My.Settings.Player1 = Player1
 
-        sex = My.Settings.Player2
+        sIme = My.Settings.Player2
         Dim Player2 As String
-        Player2 = InputBox("Unesite imena trećeg i četvrtog igrača", "WeldeRio Yamb", sex)
+        Player2 = InputBox("Unesite imena trećeg i četvrtog igrača", "WeldeRio Yamb", sIme)
         If Player2 = "" Then Exit Sub
         My.Settings.Player2 = Player2
 
@@ -196,7 +196,7 @@ errorHandler:
         On Error GoTo errorHandler
         Dim s, s1, s2 As String  'ceo string, string1 do znaka '=', string2 posle znaka '='
         Dim i As Integer
-        Dim sex As String
+        Dim sEkstenzija As String
         Dim bVecProcitani As Boolean = bArgumentiProcitani : bArgumentiProcitani = True
         For Each s In My.Application.CommandLineArgs
             If bVecProcitani Then Exit For
@@ -217,8 +217,8 @@ errorHandler:
 
             ' Takes the last three characters as the save type, e.g. "C:\igre\partija.x2y" gives
             ' "x2y". A path under three characters makes Mid raise, which jumps to errorHandler.
-            sex = LCase(Mid(s1, Len(s1) - 2, 3))
-            Select Case sex
+            sEkstenzija = LCase(Mid(s1, Len(s1) - 2, 3))
+            Select Case sEkstenzija
                 Case "x1y"
                     Dim f As New fYamb1
                     f.Show()
