@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Linq
 
 ''' <summary>
-''' The build issue's jobs: the program starts to its main menu, each game form opens with its
+''' The program starts to its main menu, each game form opens with its
 ''' dice shown after a throw, and the INI and shared settings stores keep what they are given.
 ''' </summary>
 Public Class StartTests
