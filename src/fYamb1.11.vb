@@ -72,7 +72,7 @@ Partial Public Class fYamb1
             Exit Sub
         End If
         Call sndPlay("upis.wav")
-        Call AddPotez1(Me, CType(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        Call AddPotez1(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         ' Resets the throw counter and allows a new throw for the next turn.
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -90,7 +90,7 @@ Errors:
             Exit Sub
         End If
         Call sndPlay("upis.wav")
-        Call AddPotez1(Me, CType(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        Call AddPotez1(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -156,7 +156,7 @@ Errors:
             Exit Sub
         End If
         Call sndPlay("upis.wav")
-        Call AddPotez1(Me, CType(sender, Label), lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        Call AddPotez1(Me, sender, lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -170,7 +170,7 @@ Errors:
             Exit Sub
         End If
         Call sndPlay("upis.wav")
-        Call AddPotez1(Me, CType(sender, Label), lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        Call AddPotez1(Me, sender, lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -236,7 +236,7 @@ Errors:
             Exit Sub
         End If
         Call sndPlay("upis.wav")
-        Call AddPotez1(Me, CType(sender, Label), lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        Call AddPotez1(Me, sender, lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -251,7 +251,7 @@ Errors:
             Exit Sub
         End If
         Call sndPlay("upis.wav")
-        Call AddPotez1(Me, CType(sender, Label), lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        Call AddPotez1(Me, sender, lZGD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True

@@ -78,7 +78,7 @@ Partial Public Class fYamb1
             GameOver(CInt(lZBIR.Text), lPlayer.Text)
         Else
             sndPlay("upis.wav")
-            AddPotez1(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             ' Resets the throw count and re-enables throwing for the next turn. Upisano makes the
             ' guard at the top refuse another write.
             lBacanje.Text = CStr(0)
@@ -97,7 +97,7 @@ Greska:
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez1(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje.Text = CStr(0)
             cBacaj.Enabled = True
             Upisano = True
@@ -167,7 +167,7 @@ Greska:
             GameOver(CInt(lZBIR.Text), lPlayer.Text)
         Else
             sndPlay("upis.wav")
-            AddPotez1(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje.Text = CStr(0)
             cBacaj.Enabled = True
             Upisano = True
@@ -183,7 +183,7 @@ Greska:
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez1(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje.Text = CStr(0)
             cBacaj.Enabled = True
             Upisano = True
@@ -252,7 +252,7 @@ Greska:
             GameOver(CInt(lZBIR.Text), lPlayer.Text)
         Else
             sndPlay("upis.wav")
-            AddPotez1(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje.Text = CStr(0)
             cBacaj.Enabled = True
             Upisano = True
@@ -268,7 +268,7 @@ Greska:
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez1(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje.Text = CStr(0)
             cBacaj.Enabled = True
             Upisano = True

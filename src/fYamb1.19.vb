@@ -71,7 +71,7 @@ preskoci:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         ' Recorded after every total is recomputed, so the saved move carries the updated values.
-        AddPotez1(Me, CType(sender, Label), lZR, lZbir1, lZBIR, True, False, lZ2R, lZbir2, lZ2R.Text, True)
+        AddPotez1(Me, sender, lZR, lZbir1, lZBIR, True, False, lZ2R, lZbir2, lZ2R.Text, True)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -84,7 +84,7 @@ Err:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZR, lZbir1, lZBIR, True, False, lZ2R, lZbir2, lZ2R.Text, True)
+        AddPotez1(Me, sender, lZR, lZbir1, lZBIR, True, False, lZ2R, lZbir2, lZ2R.Text, True)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -131,7 +131,7 @@ Err:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -142,7 +142,7 @@ Err:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True

@@ -96,7 +96,7 @@ Partial Public Class fYamb1
 
         ' The move is recorded only after the totals are updated, so the record sees the new
         ' values.
-        AddPotez1(Me, CType(sender, Label), lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         ' Resetting the roll counter and enabling cBacaj starts the next turn. Upisano then blocks
         ' a second entry until it is cleared.
@@ -125,7 +125,7 @@ Greska:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje.Text = 0
 
@@ -216,7 +216,7 @@ Greska:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje.Text = 0
 
@@ -241,7 +241,7 @@ Greska:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje.Text = 0
 
@@ -323,7 +323,7 @@ Greska:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje.Text = 0
 
@@ -348,7 +348,7 @@ Greska:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje.Text = 0
 
@@ -438,7 +438,7 @@ Greska:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje.Text = 0
 
@@ -463,7 +463,7 @@ Greska:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje.Text = 0
 

@@ -65,7 +65,7 @@ Partial Public Class fYamb1
         sndPlay("upis.wav")
         ' AddPotez1 is called before the dice are cleared and the roll count reset. It is passed
         ' the cell, its column total and both sums after they have been updated.
-        AddPotez1(Me, CType(sender, Label), lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         ' Resetting the roll count and enabling cBacaj starts the next turn. While Upisano stays
         ' True, the first guard refuses any further write.
         lBacanje.Text = 0
@@ -86,7 +86,7 @@ Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -146,7 +146,7 @@ Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -164,7 +164,7 @@ Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -223,7 +223,7 @@ Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -241,7 +241,7 @@ Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -302,7 +302,7 @@ Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -321,7 +321,7 @@ Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez1(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True

@@ -138,7 +138,7 @@ Partial Public Class fYamb1
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         ' Resetting the throw count and enabling the throw button starts the next turn.
         lBacanje.Text = 0
@@ -162,7 +162,7 @@ L0:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -301,7 +301,7 @@ L0:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -324,7 +324,7 @@ L0:
 
         sndPlay("upis.wav")
 
-        AddPotez1(Me, CType(sender, Label), lZN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
 
         lBacanje.Text = 0

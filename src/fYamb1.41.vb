@@ -60,7 +60,7 @@ Partial Public Class fYamb1
 							sndPlay("upis.wav")
 							' AddPotez1 gets the cell and the three totals this entry changed:
 							' column, section and grand.
-							AddPotez1(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+							AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 							' The throw counter goes back to 0 and the throw button is enabled for
 							' the next turn. Upisano blocks another entry until it is cleared
 							' elsewhere.
@@ -87,7 +87,7 @@ GREXAMB:
 			Exit Sub
 		End If
 		sndPlay("upis.wav")
-		AddPotez1(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+		AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 		lBacanje.Text = 0
 		cBacaj.Enabled = True
 		SN.Visible = False
@@ -146,7 +146,7 @@ GREXAMB:
 									Exit Sub
 								End If
 								sndPlay("upis.wav")
-								AddPotez1(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+								AddPotez1(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 								lBacanje.Text = 0
 								cBacaj.Enabled = True
 								Najava = False
@@ -169,7 +169,7 @@ GREX:
 			Exit Sub
 		End If
 		sndPlay("upis.wav")
-		AddPotez1(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+		AddPotez1(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 		lBacanje.Text = 0
 		cBacaj.Enabled = True
 		Najava = False
@@ -223,7 +223,7 @@ GREX:
 									Exit Sub
 								End If
 								sndPlay("upis.wav")
-								AddPotez1(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+								AddPotez1(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 								lBacanje.Text = 0
 								cBacaj.Enabled = True
 								Najava = False
@@ -245,7 +245,7 @@ GREX:
 			Exit Sub
 		End If
 		sndPlay("upis.wav")
-		AddPotez1(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+		AddPotez1(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 		lBacanje.Text = 0
 		cBacaj.Enabled = True
 		Najava = False
@@ -301,7 +301,7 @@ GREX:
 									Exit Sub
 								End If
 								sndPlay("upis.wav")
-								AddPotez1(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+								AddPotez1(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 								lBacanje.Text = 0
 								cBacaj.Enabled = True
 								Najava = False
@@ -324,7 +324,7 @@ GREX:
 			Exit Sub
 		End If
 		sndPlay("upis.wav")
-		AddPotez1(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+		AddPotez1(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 		lBacanje.Text = 0
 		cBacaj.Enabled = True
 		Najava = False

@@ -97,7 +97,7 @@ Partial Public Class fYamb1
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -115,7 +115,7 @@ Err:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -206,7 +206,7 @@ Err:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -224,7 +224,7 @@ Err:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez1(Me, CType(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez1(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True

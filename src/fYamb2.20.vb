@@ -73,7 +73,7 @@ Partial Public Class fYamb2
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         ' Reset the throw count and re-enable throwing for the next player, and block a second
         ' entry this turn.
@@ -96,7 +96,7 @@ a:      MsgBox(Err.Description, MsgBoxStyle.Critical)
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = CInt(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -167,7 +167,7 @@ a:      MsgBox(Err.Description, MsgBoxStyle.Critical)
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = CInt(0)
         cBacaj.Enabled = True
@@ -187,7 +187,7 @@ a:      MsgBox(Err.Description, MsgBoxStyle.Critical)
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = CInt(0)
         cBacaj.Enabled = True
         Upisano = True

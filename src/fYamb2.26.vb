@@ -56,7 +56,7 @@ Partial Public Class fYamb2
         ' change are skipped.
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         ' Resetting the roll count and setting Upisano means the next entry needs a new roll and
         ' blocks a second entry in this turn.
         lBacanje.Text = 0
@@ -73,7 +73,7 @@ Err_:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -121,7 +121,7 @@ Err_:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -133,7 +133,7 @@ Err_:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -169,7 +169,7 @@ Err_:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -181,7 +181,7 @@ Err_:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True

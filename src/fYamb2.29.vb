@@ -55,7 +55,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
         ' This runs after the totals are updated, so the labels passed in already hold the
         ' post-move values.
-        AddPotez2(Me, CType(sender, Label), Me.lZ3DG, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3DG, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         ' Resets the throw count for the next player. The Integer 0 is stored as the text "0".
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -72,7 +72,7 @@ ErrHandling:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), Me.lZ3DG, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3DG, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -123,7 +123,7 @@ ErrHandling:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), Me.lZ3G, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3G, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -136,7 +136,7 @@ ErrHandling:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), Me.lZ3G, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3G, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -186,7 +186,7 @@ ErrHandling:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), Me.lZ3R, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3R, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -199,7 +199,7 @@ ErrHandling:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), Me.lZ3R, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3R, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -251,7 +251,7 @@ ErrHandling:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), Me.lZ3D, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3D, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -264,7 +264,7 @@ ErrHandling:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), Me.lZ3D, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, Me.lZ3D, Me.lZbir3, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True

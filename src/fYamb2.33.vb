@@ -60,7 +60,7 @@ Partial Public Class fYamb2
         ' enabled, Upisano stops a second write, selections are cleared and the turn indicator
         ' switches to pct2.
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True
@@ -79,7 +79,7 @@ skretanje:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True
@@ -132,7 +132,7 @@ skretanje:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True
@@ -149,7 +149,7 @@ skretanje:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True
@@ -202,7 +202,7 @@ skretanje:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True
@@ -219,7 +219,7 @@ skretanje:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True
@@ -272,7 +272,7 @@ skretanje:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True
@@ -289,7 +289,7 @@ skretanje:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
         Upisano = True

@@ -131,7 +131,7 @@ Partial Public Class fYamb2
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         ' Resets the throw counter, reopens the throw button, drops the announcement and marks the
         ' entry done, then swaps pct1 and pct2 to hand over the turn.
@@ -154,7 +154,7 @@ err1:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -280,7 +280,7 @@ err1:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -300,7 +300,7 @@ err1:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False

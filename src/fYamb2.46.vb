@@ -50,7 +50,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
 
         ' By this point the labels passed in already hold the updated totals.
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -74,7 +74,7 @@ Err1:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -121,7 +121,7 @@ Err1:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -140,7 +140,7 @@ Err1:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -186,7 +186,7 @@ Err1:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -205,7 +205,7 @@ Err1:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -249,7 +249,7 @@ Err1:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False
@@ -267,7 +267,7 @@ Err1:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         SN.Visible = False

@@ -53,7 +53,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
         ' The move is recorded only after the totals are updated, so the record holds the labels
         ' as they stand after this write.
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         ' The throw count resets and rolling is re-enabled for the next player.
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -75,7 +75,7 @@ l:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Najava = False
@@ -115,7 +115,7 @@ l:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Najava = False
@@ -129,7 +129,7 @@ l:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Najava = False
@@ -171,7 +171,7 @@ l:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Najava = False
@@ -185,7 +185,7 @@ l:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Najava = False
@@ -225,7 +225,7 @@ l:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Najava = False
@@ -239,7 +239,7 @@ l:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Najava = False

@@ -58,7 +58,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
 
         ' Unlike the second field, this also passes l1Z2D, l1Zbir2 and the current text of l1Z2D.
-        AddPotez2(Me, CType(sender, Label), l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
+        AddPotez2(Me, sender, l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -77,7 +77,7 @@ Error_Handler:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
+        AddPotez2(Me, sender, l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -140,7 +140,7 @@ Error_Handler:
         sndPlay("upis.wav")
 
         ' Passes Nothing and "0" where the ones field passes l1Z2D, l1Zbir2 and its text.
-        AddPotez2(Me, CType(sender, Label), l1ZD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, l1ZD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         ' Resets the throw counter and enables the throw button for the first player, who takes
         ' the turn below.
@@ -158,7 +158,7 @@ Error_Handler:
 
         sndPlay("upis.wav")
 
-        AddPotez2(Me, CType(sender, Label), l1ZD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, l1ZD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True

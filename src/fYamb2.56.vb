@@ -70,7 +70,7 @@ Partial Public Class fYamb2
 
         sndPlay("upis.wav")
         ' Called only after the sums are recomputed, so it receives the updated totals.
-        Call mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        Call mPonistiUpis.AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -86,7 +86,7 @@ err:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        Call mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        Call mPonistiUpis.AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -152,7 +152,7 @@ err:
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
 
         sndPlay("upis.wav")
-        Call mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        Call mPonistiUpis.AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -167,7 +167,7 @@ err:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        Call mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        Call mPonistiUpis.AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True

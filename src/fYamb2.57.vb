@@ -97,7 +97,7 @@ Partial Public Class fYamb2
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         End If
         ' The throw counter is reset, rolling is re-enabled and Upisano blocks a second write
         ' until the turn changes.
@@ -119,7 +119,7 @@ ErrorHandler:
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         End If
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -210,7 +210,7 @@ ErrorHandler:
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         End If
         lBacanje.Text = 0
         cBacaj.Enabled = True
@@ -228,7 +228,7 @@ ErrorHandler:
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez2(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez2(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         End If
         lBacanje.Text = 0
         cBacaj.Enabled = True

@@ -94,7 +94,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
         ' The move is recorded for undo with the clicked cell, the column and grand totals, and,
         ' for the first cell only, the second-part label and its new value.
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
+        mPonistiUpis.AddPotez2(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
         ' The throw counter is reset and the throw button re-enabled for the next player, then the
         ' turn pictures swap to hand the move to player one.
         lBacanje.Text = 0
@@ -112,7 +112,7 @@ meError:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then Call GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
+        mPonistiUpis.AddPotez2(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -179,7 +179,7 @@ meError:
         '================================================================================================================================
         sndPlay("upis.wav")
         ' The second cell affects no second-part score, so none is passed and its value is "0".
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        mPonistiUpis.AddPotez2(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
@@ -194,7 +194,7 @@ meError:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then Call GameOver2(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        mPonistiUpis.AddPotez2(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True

@@ -78,7 +78,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
         ' Records the move with the clicked cell, its column sum, the section total and the grand
         ' total.
-        AddPotez2(Me, CType(sender, Label), l1Z3R, l1Zbir3, l1ZBIR, _
+        AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
         ' Resets the throw counter and enables throwing for the next player.
         lBacanje.Text = CStr(0)
@@ -97,7 +97,7 @@ greska:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3R, l1Zbir3, l1ZBIR, False, True, _
+        AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -171,7 +171,7 @@ greska:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3D, l1Zbir3, l1ZBIR, _
+        AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -188,7 +188,7 @@ greska:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3D, l1Zbir3, l1ZBIR, False, True, _
+        AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -253,7 +253,7 @@ greska:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3S, l1Zbir3, l1ZBIR, _
+        AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -270,7 +270,7 @@ greska:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3S, l1Zbir3, l1ZBIR, False, True, _
+        AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -339,7 +339,7 @@ greska:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3GD, l1Zbir3, l1ZBIR, _
+        AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -356,7 +356,7 @@ greska:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3GD, l1Zbir3, l1ZBIR, False, True, _
+        AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True

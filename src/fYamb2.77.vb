@@ -39,7 +39,7 @@ Partial Public Class fYamb2
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         ' The move is recorded only after the cell and every total have been written.
-        AddPotez2(Me, CType(sender, Label), l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         ' Resetting the throw counter and re-enabling the throw button lets the next player start
         ' a fresh sequence.
         lBacanje.Text = CStr(0)
@@ -57,7 +57,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -89,7 +89,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         ' hand-off.
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -102,7 +102,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -132,7 +132,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -145,7 +145,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -175,7 +175,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True
@@ -188,7 +188,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
         Upisano = True

@@ -78,7 +78,7 @@ Dalje:
         sndPlay("upis.wav")
         ' The move is logged with the clicked label, the difference label, the column and game
         ' totals and the current difference text.
-        AddPotez2(Me, CType(sender, Label), l1Z2g, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2g.Text, False)
+        AddPotez2(Me, sender, l1Z2g, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2g.Text, False)
 
         ' Resetting the throw count and enabling the throw button prepares the next player's turn.
         lBacanje.Text = CStr(0)
@@ -100,7 +100,7 @@ Greska:
         End If
 
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z2g, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2g.Text, False)
+        AddPotez2(Me, sender, l1Z2g, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2g.Text, False)
 
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -178,7 +178,7 @@ Dalje:
         End If
 
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
+        AddPotez2(Me, sender, l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
 
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -197,7 +197,7 @@ Greska:
         End If
 
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
+        AddPotez2(Me, sender, l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
 
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -275,7 +275,7 @@ Dalje:
         End If
 
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z2D, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2D.Text, False)
+        AddPotez2(Me, sender, l1Z2D, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2D.Text, False)
 
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True
@@ -294,7 +294,7 @@ Greska:
         End If
 
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1Z2D, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2D.Text, False)
+        AddPotez2(Me, sender, l1Z2D, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2D.Text, False)
 
         lBacanje.Text = CStr(0)
         cBacaj.Enabled = True

@@ -65,7 +65,7 @@ Partial Public Class fYamb2
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         ' The move is recorded only after the cell and all totals are updated.
-        AddPotez2(Me, CType(sender, Label), l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False
         ' Upisano blocks a second write until it is cleared, and swapping pct2 and pct1 passes the
         ' turn.
@@ -78,7 +78,7 @@ ErrHandler:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False
         ' Here the cell is forced to "0" only after the move has been recorded.
         SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True : l1SN5.Text = "0" : Exit Sub
@@ -121,7 +121,7 @@ ErrHandler:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False
         SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True : Exit Sub
 
@@ -130,7 +130,7 @@ ErrHandler:
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez2(Me, CType(sender, Label), l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez2(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False
         SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True : l1SN6.Text = "0" : Exit Sub
     End Sub

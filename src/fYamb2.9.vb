@@ -247,7 +247,7 @@ Err_Handler:
 
         sndPlay("upis.wav")
         ' Recorded after the totals are updated, so the entry holds the new values.
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), lZD, lZbir1, lZBIR, True, False, lZ2D, lZbir2, lZ2D.Text, True)
+        mPonistiUpis.AddPotez2(Me, sender, lZD, lZbir1, lZBIR, True, False, lZ2D, lZbir2, lZ2D.Text, True)
 
         ' Resets the throw count for the other player.
         Me.lBacanje.Text = 0
@@ -269,7 +269,7 @@ Err_handler:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), lZD, lZbir1, lZBIR, True, False, lZ2D, lZbir2, lZ2D.Text, True)
+        mPonistiUpis.AddPotez2(Me, sender, lZD, lZbir1, lZBIR, True, False, lZ2D, lZbir2, lZ2D.Text, True)
 
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
@@ -357,7 +357,7 @@ Err_handler:
         End If
         sndPlay("upis.wav")
         ' Unlike the top field, no lZ2D or lZbir2 is passed here.
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), lZD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        mPonistiUpis.AddPotez2(Me, sender, lZD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True
@@ -377,7 +377,7 @@ Err_handler:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        mPonistiUpis.AddPotez2(Me, CType(sender, Label), lZD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        mPonistiUpis.AddPotez2(Me, sender, lZD, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         Me.lBacanje.Text = 0
         Me.cBacaj.Enabled = True

@@ -103,7 +103,7 @@ Partial Public Class fYamb4
 
         sndPlay("upis.wav")
         ' The ones handler also passes lZ2S and lZbir2, since this move can change them.
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, True, False, lZ2S, lZbir2, lZ2S.Text, True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, True, False, lZ2S, lZbir2, lZ2S.Text, True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)
@@ -156,7 +156,7 @@ Errs:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, True, False, lZ2S, lZbir2, lZ2S.Text, True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, True, False, lZ2S, lZbir2, lZ2S.Text, True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)
@@ -268,7 +268,7 @@ Errs:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)
@@ -313,7 +313,7 @@ Errs:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)

@@ -92,7 +92,7 @@ Partial Public Class fYamb4
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         ' Clears the dice, roll counters and announcement so that the second player starts a fresh
         ' turn.
@@ -134,7 +134,7 @@ GreskaPreduzeta:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)
@@ -239,7 +239,7 @@ GreskaPreduzeta:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)
@@ -279,7 +279,7 @@ GreskaPreduzeta:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)

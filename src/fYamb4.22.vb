@@ -91,7 +91,7 @@ Partial Public Class fYamb4
             mMain.sndPlay("upis.wav")
             ' The move is recorded together with the totals it changed. This call differs from the
             ' one in lDG6_Click only in its final argument.
-            mPonistiUpis.AddPotez4(Me, DirectCast(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+            mPonistiUpis.AddPotez4(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True
@@ -133,7 +133,7 @@ L0:
             Exit Sub
         Else
             mMain.sndPlay("upis.wav")
-            mPonistiUpis.AddPotez4(Me, DirectCast(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+            mPonistiUpis.AddPotez4(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True
@@ -240,7 +240,7 @@ L0:
             mMain.GameOver4(CInt(lZBIR.Text), CStr(lPlayer.Text), CInt(l1ZBIR.Text), CStr(lPlayer2.Text))
         Else
             mMain.sndPlay("upis.wav")
-            mPonistiUpis.AddPotez4(Me, DirectCast(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            mPonistiUpis.AddPotez4(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True
@@ -275,7 +275,7 @@ L0:
             Exit Sub
         Else
             mMain.sndPlay("upis.wav")
-            mPonistiUpis.AddPotez4(Me, DirectCast(sender, Label), lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+            mPonistiUpis.AddPotez4(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True

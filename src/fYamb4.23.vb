@@ -117,7 +117,7 @@ Partial Public Class fYamb4
 
         ' Logs the move for undo with the field, the column total, the player total and the grand
         ' total. sender is always lG6 here, since this handler is wired only to lG6.
-        AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0
         lBacanje1.Text = 0
         cBacaj.Enabled = True
@@ -173,7 +173,7 @@ ErrHandler:
         End If
         sndPlay("upis.wav")
 
-        AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0
         lBacanje1.Text = 0
         cBacaj.Enabled = True
@@ -313,7 +313,7 @@ ErrHandler:
         sndPlay("upis.wav")
 
 
-        AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0
         lBacanje1.Text = 0
         cBacaj.Enabled = True
@@ -364,7 +364,7 @@ ErrHandler:
         sndPlay("upis.wav")
 
 
-        AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0
         lBacanje1.Text = 0
         cBacaj.Enabled = True

@@ -88,7 +88,7 @@ Partial Public Class fYamb4
         End If
 
         mMain.sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje2.Text = CStr(0)
         Me.lBacanje1.Text = CStr(0)
         Me.cBacaj.Enabled = True
@@ -133,7 +133,7 @@ ErrHand:
         End If
 
         mMain.sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje2.Text = CStr(0)
         Me.lBacanje1.Text = CStr(0)
         Me.cBacaj.Enabled = True
@@ -239,7 +239,7 @@ ErrHand:
         End If
 
         mMain.sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje2.Text = CStr(0)
         Me.lBacanje1.Text = CStr(0)
         Me.cBacaj.Enabled = True
@@ -282,7 +282,7 @@ ErrHand:
         End If
 
         mMain.sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
         Me.lBacanje2.Text = CStr(0)
         Me.lBacanje1.Text = CStr(0)
         Me.cBacaj.Enabled = True

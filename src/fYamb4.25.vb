@@ -74,7 +74,7 @@ Partial Public Class fYamb4
         Else
             sndPlay("upis.wav")
             'Ponisti potez
-            AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+            AddPotez4(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True
@@ -125,7 +125,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             'Ponisti potez
-            AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
+            AddPotez4(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", False)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True
@@ -248,7 +248,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             'Ponisti potez
-            AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, True, False, lZ2G, lZbir2, lZ2G.Text, True)
+            AddPotez4(Me, sender, lZG, lZbir1, lZBIR, True, False, lZ2G, lZbir2, lZ2G.Text, True)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True
@@ -292,7 +292,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             'Ponisti potez
-            AddPotez4(Me, CType(sender, Label), lZG, lZbir1, lZBIR, True, False, lZ2G, lZbir2, lZ2G.Text, True)
+            AddPotez4(Me, sender, lZG, lZbir1, lZBIR, True, False, lZ2G, lZbir2, lZ2G.Text, True)
             lBacanje2.Text = 0
             lBacanje1.Text = 0
             cBacaj.Enabled = True

@@ -77,7 +77,7 @@ Partial Public Class fYamb4
 
         ' Called after the labels above are updated, so it receives the clicked cell, the column
         ' partial, lZbir3 and lZBIR in their new state.
-        AddPotez4(Me, DirectCast(sender, Label), lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         ' Both throw counters restart at 0 for the next turn.
         lBacanje2.Text = 0
@@ -133,7 +133,7 @@ error_:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, DirectCast(sender, Label), lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3DG, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -229,7 +229,7 @@ error_:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, DirectCast(sender, Label), lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -275,7 +275,7 @@ error_:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, DirectCast(sender, Label), lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3G, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -377,7 +377,7 @@ error_:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, DirectCast(sender, Label), lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -422,7 +422,7 @@ error_:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, DirectCast(sender, Label), lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3R, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0

@@ -66,7 +66,7 @@ Partial Public Class fYamb4
         End If
         mMain.sndPlay("upis.wav")
         ' Passes the clicked box along with the column sum and both totals it changed.
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        mPonistiUpis.AddPotez4(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         ' Resets both roll counters and enables both roll buttons so the next player can roll.
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
@@ -99,7 +99,7 @@ Err:
 
         End If
         mMain.sndPlay("upis.wav")
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        mPonistiUpis.AddPotez4(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -167,7 +167,7 @@ Err:
 
         End If
         mMain.sndPlay("upis.wav")
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        mPonistiUpis.AddPotez4(Me, sender, lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -193,7 +193,7 @@ Err:
 
         End If
         mMain.sndPlay("upis.wav")
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        mPonistiUpis.AddPotez4(Me, sender, lZ3S, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -264,7 +264,7 @@ Err:
 
         End If
         mMain.sndPlay("upis.wav")
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        mPonistiUpis.AddPotez4(Me, sender, lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -290,7 +290,7 @@ Err:
 
         End If
         mMain.sndPlay("upis.wav")
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        mPonistiUpis.AddPotez4(Me, sender, lZ3GD, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         mMain.Upisano = True

@@ -50,7 +50,7 @@ Partial Public Class fYamb4
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         ' The move is logged only after the check for game over, so the final entry is not logged.
-        AddPotez4(Me, CType(sender, Label), lZ2D, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2D.Text, False)
+        AddPotez4(Me, sender, lZ2D, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2D.Text, False)
         ' Roll counters return to 0 and both roll buttons are re-enabled for the next player.
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
@@ -72,7 +72,7 @@ lbErr:  MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), lZ2D, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2D.Text, False)
+        AddPotez4(Me, sender, lZ2D, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2D.Text, False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True
@@ -115,7 +115,7 @@ lbErr:  MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), lZ2S, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2S.Text, False)
+        AddPotez4(Me, sender, lZ2S, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2S.Text, False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True
@@ -132,7 +132,7 @@ lbErr:  MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), lZ2S, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2S.Text, False)
+        AddPotez4(Me, sender, lZ2S, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2S.Text, False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True
@@ -173,7 +173,7 @@ lbErr:  MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), lZ2GD, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2GD.Text, False)
+        AddPotez4(Me, sender, lZ2GD, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2GD.Text, False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True
@@ -190,7 +190,7 @@ lbErr:  MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), lZ2GD, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2GD.Text, False)
+        AddPotez4(Me, sender, lZ2GD, lZbir2, lZBIR, True, True, Nothing, Nothing, lZ2GD.Text, False)
         lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True

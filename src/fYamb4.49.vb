@@ -81,7 +81,7 @@ Partial Public Class fYamb4
             Exit Sub
         End If
 
-        AddPotez4(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         ' Integer 0 is converted to the text "0".
         lBacanje2.Text = 0
@@ -119,7 +119,7 @@ gr:
             Exit Sub
         End If
 
-        AddPotez4(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -200,7 +200,7 @@ gr:
             Exit Sub
         End If
 
-        AddPotez4(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -235,7 +235,7 @@ gr:
             Exit Sub
         End If
 
-        AddPotez4(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -314,7 +314,7 @@ gr:
             Exit Sub
         End If
 
-        AddPotez4(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -348,7 +348,7 @@ gr:
             Exit Sub
         End If
 
-        AddPotez4(Me, CType(sender, Label), lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3N, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0

@@ -97,7 +97,7 @@ Handles lDR5.Click
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         ' Resetting both throw counters and re-enabling both throw buttons gets the next player's
         ' turn ready.
@@ -155,7 +155,7 @@ Za:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -277,7 +277,7 @@ Za:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -328,7 +328,7 @@ za:
 
         sndPlay("upis.wav")
 
-        AddPotez4(Me, CType(sender, Label), lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0

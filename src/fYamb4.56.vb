@@ -38,7 +38,7 @@ Partial Public Class fYamb4
 
         ' This is called after all totals are updated and before the dice are cleared, so it sees
         ' the written cell and the new section, column and grand totals.
-        AddPotez4(Me, DirectCast(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -92,7 +92,7 @@ err_handler:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -159,7 +159,7 @@ err_handler:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -200,7 +200,7 @@ err_handler:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -275,7 +275,7 @@ err_handler:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
+        AddPotez4(Me, sender, l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -316,7 +316,7 @@ err_handler:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
+        AddPotez4(Me, sender, l1ZD, l1Zbir1, l1ZBIR, True, False, l1Z2D, l1Zbir2, l1Z2D.Text, True)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0

@@ -101,7 +101,7 @@ Partial Public Class fYamb4
 
 
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
         lBacanje2.Text = CStr(0)
@@ -173,7 +173,7 @@ greska:
 
 
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
         lBacanje2.Text = CStr(0)
@@ -322,7 +322,7 @@ greska:
 
 
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
         lBacanje2.Text = CStr(0)
@@ -392,7 +392,7 @@ greska:
 
 
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+        AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
         lBacanje2.Text = CStr(0)

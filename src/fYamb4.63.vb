@@ -63,7 +63,7 @@ Partial Public Class fYamb4
             GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
         Else
             sndPlay("upis.wav")
-            AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje2.Text = 0 : lBacanje1.Text = 0
             cBacaj.Enabled = True : cBacaj1.Enabled = True
             ' Upisano blocks a second entry in the same turn. The reset block below clears the
@@ -97,7 +97,7 @@ Gr:     MsgBox(Err.Description, MsgBoxStyle.Critical)
             GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
         Else
             sndPlay("upis.wav")
-            AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje2.Text = 0 : lBacanje1.Text = 0
             cBacaj.Enabled = True : cBacaj1.Enabled = True
             Upisano = True : OcistiSvaPolja() : bVecSeMenja = True
@@ -166,7 +166,7 @@ Gr:     MsgBox(Err.Description, MsgBoxStyle.Critical)
             GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
         Else
             sndPlay("upis.wav")
-            AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje2.Text = 0 : lBacanje1.Text = 0
             cBacaj.Enabled = True : cBacaj1.Enabled = True
             Upisano = True : OcistiSvaPolja() : bVecSeMenja = True
@@ -194,7 +194,7 @@ Gr:     MsgBox(Err.Description, MsgBoxStyle.Critical)
             GameOver4(lZBIR.Text, lPlayer.Text, l1ZBIR.Text, lPlayer2.Text)
         Else
             sndPlay("upis.wav")
-            AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+            AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
             lBacanje2.Text = 0 : lBacanje1.Text = 0
             cBacaj.Enabled = True : cBacaj1.Enabled = True
             Upisano = True : OcistiSvaPolja() : bVecSeMenja = True

@@ -88,7 +88,7 @@ Partial Public Class fYamb4
 
       sndPlay("upis.wav")
 
-      AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+      AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
       lBacanje2.Text = 0
       lBacanje1.Text = 0
@@ -142,7 +142,7 @@ Err_:
 
       sndPlay("upis.wav")
 
-      AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+      AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
       lBacanje2.Text = 0
       lBacanje1.Text = 0
@@ -255,7 +255,7 @@ Err_:
 
       sndPlay("upis.wav")
 
-      AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+      AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
       lBacanje2.Text = 0
       lBacanje1.Text = 0
@@ -304,7 +304,7 @@ Err_:
 
       sndPlay("upis.wav")
 
-      AddPotez4(Me, CType(sender, Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
+      AddPotez4(Me, sender, l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
       lBacanje2.Text = 0
       lBacanje1.Text = 0

@@ -69,7 +69,7 @@ gotoSum4:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
+        AddPotez4(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)
@@ -117,7 +117,7 @@ err1:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
+        AddPotez4(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
 
         lBacanje2.Text = CInt(0)
         lBacanje1.Text = CInt(0)

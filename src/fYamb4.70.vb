@@ -76,7 +76,7 @@ Partial Public Class fYamb4
 
         ' Records the clicked label and the totals this entry changed so the move can be undone.
         ' The cast holds because this handler only receives label clicks.
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), l1ZG, _
+        mPonistiUpis.AddPotez4(Me, sender, l1ZG, _
                            l1Zbir1, l1ZBIR, False, True, Nothing, _
                            Nothing, "0", True)
         '*************************************
@@ -127,7 +127,7 @@ greska:
         '*************************************
         sndPlay("upis.wav")
 
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), l1ZG, _
+        mPonistiUpis.AddPotez4(Me, sender, l1ZG, _
                            l1Zbir1, l1ZBIR, False, True, Nothing, _
                            Nothing, "0", True)
         '*************************************
@@ -221,7 +221,7 @@ greska:
 
         sndPlay("upis.wav")
 
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), l1ZG, _
+        mPonistiUpis.AddPotez4(Me, sender, l1ZG, _
                            l1Zbir1, l1ZBIR, False, True, Nothing, _
                            Nothing, "0", True)
 
@@ -268,7 +268,7 @@ greska:
 
         sndPlay("upis.wav")
 
-        mPonistiUpis.AddPotez4(Me, CType(sender, Label), l1ZG, _
+        mPonistiUpis.AddPotez4(Me, sender, l1ZG, _
                            l1Zbir1, l1ZBIR, False, True, Nothing, _
                            Nothing, "0", True)
 

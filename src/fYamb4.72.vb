@@ -89,7 +89,7 @@ Partial Public Class fYamb4
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         ' Records the move so it can be undone.
-        AddPotez4(Me, DirectCast(sender, Label), l1ZG, l1Zbir1, l1ZBIR, True, False, l1Z2g, l1Zbir2, l1Z2g.Text, True)
+        AddPotez4(Me, sender, l1ZG, l1Zbir1, l1ZBIR, True, False, l1Z2g, l1Zbir2, l1Z2g.Text, True)
         lBacanje2.Text = CStr(0)
         lBacanje1.Text = CStr(0)
         cBacaj.Enabled = True
@@ -137,7 +137,7 @@ Kraj:
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
-        AddPotez4(Me, DirectCast(sender, Label), l1ZG, l1Zbir1, l1ZBIR, True, False, l1Z2g, l1Zbir2, l1Z2g.Text, True)
+        AddPotez4(Me, sender, l1ZG, l1Zbir1, l1ZBIR, True, False, l1Z2g, l1Zbir2, l1Z2g.Text, True)
         lBacanje2.Text = CStr(0)
         lBacanje1.Text = CStr(0)
         cBacaj.Enabled = True

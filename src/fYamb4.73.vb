@@ -128,7 +128,7 @@ Partial Public Class fYamb4
 		End If
 		
 		sndPlay("upis.wav")
-		AddPotez4(Me, CType(sender, Label), l1ZR, l1Zbir1, l1ZBIR, True, False, l1Z2R, l1Zbir2, l1Z2R.Text, True)
+		AddPotez4(Me, sender, l1ZR, l1Zbir1, l1ZBIR, True, False, l1Z2R, l1Zbir2, l1Z2R.Text, True)
 		
 		lBacanje2.Text = 0
 		lBacanje1.Text = 0
@@ -189,7 +189,7 @@ eH: 	MsgBox(Err.Description, MsgBoxStyle.Critical)
 		End If
 		
 		sndPlay("upis.wav")
-		AddPotez4(Me, CType(sender, Label), l1ZR, l1Zbir1, l1ZBIR, True, False, l1Z2R, l1Zbir2, l1Z2R.Text, True)
+		AddPotez4(Me, sender, l1ZR, l1Zbir1, l1ZBIR, True, False, l1Z2R, l1Zbir2, l1Z2R.Text, True)
 		
 		lBacanje2.Text = 0
 		lBacanje1.Text = 0

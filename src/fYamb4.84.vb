@@ -65,7 +65,7 @@ Partial Public Class fYamb4
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1Z3G, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, l1Z3G, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = "0"
         lBacanje1.Text = "0"
         cBacaj.Enabled = True
@@ -120,7 +120,7 @@ Dir_Err:
             Exit Sub
         Else
             sndPlay("upis.wav")
-            AddPotez4(Me, CType(sender, Label), l1Z3G, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+            AddPotez4(Me, sender, l1Z3G, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
             lBacanje2.Text = "0"
             lBacanje1.Text = "0"
             cBacaj.Enabled = True
@@ -221,7 +221,7 @@ Dir_Err:
             Exit Sub
         End If
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = "0"
         lBacanje1.Text = "0"
         cBacaj.Enabled = True
@@ -271,7 +271,7 @@ Dir_Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = "0"
         lBacanje1.Text = "0"
         cBacaj.Enabled = True
@@ -368,7 +368,7 @@ Dir_Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = "0"
         lBacanje1.Text = "0"
         cBacaj.Enabled = True
@@ -418,7 +418,7 @@ Dir_Err:
         End If
 
         sndPlay("upis.wav")
-        AddPotez4(Me, CType(sender, Label), l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        AddPotez4(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         lBacanje2.Text = "0"
         lBacanje1.Text = "0"
         cBacaj.Enabled = True

@@ -57,7 +57,7 @@ Partial Public Class fYamb4
 
         ' Records the move after the subtotal and both totals are updated, so the record carries
         ' the new values.
-        Call AddPotez4(Me, DirectCast(sender, Label), l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        Call AddPotez4(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -121,7 +121,7 @@ here:
 
         sndPlay("upis.wav")
 
-        Call AddPotez4(Me, DirectCast(sender, Label), l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        Call AddPotez4(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -212,7 +212,7 @@ here:
 
         sndPlay("upis.wav")
 
-        Call AddPotez4(Me, DirectCast(sender, Label), l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        Call AddPotez4(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -267,7 +267,7 @@ here:
 
         sndPlay("upis.wav")
 
-        Call AddPotez4(Me, DirectCast(sender, Label), l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        Call AddPotez4(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -358,7 +358,7 @@ here:
 
         sndPlay("upis.wav")
 
-        Call AddPotez4(Me, DirectCast(sender, Label), l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        Call AddPotez4(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
@@ -412,7 +412,7 @@ here:
 
         sndPlay("upis.wav")
 
-        Call AddPotez4(Me, DirectCast(sender, Label), l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
+        Call AddPotez4(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
         lBacanje2.Text = 0
         lBacanje1.Text = 0
