@@ -81,7 +81,7 @@ Partial Public Class fYamb1
             AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
             ' Resets the throw count and re-enables throwing for the next turn. Upisano makes the
             ' guard at the top refuse another write.
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()
@@ -98,7 +98,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()
@@ -168,7 +168,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()
@@ -184,7 +184,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()
@@ -253,7 +253,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()
@@ -269,7 +269,7 @@ Greska:
         Else
             sndPlay("upis.wav")
             AddPotez1(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()

@@ -72,7 +72,7 @@ preskoci:
         sndPlay("upis.wav")
         ' Recorded after every total is recomputed, so the saved move carries the updated values.
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, True, False, lZ2R, lZbir2, lZ2R.Text, True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -85,7 +85,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, True, False, lZ2R, lZbir2, lZ2R.Text, True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -132,7 +132,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -143,7 +143,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()

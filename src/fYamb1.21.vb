@@ -55,7 +55,7 @@ Partial Public Class fYamb1
         ' can be undone.
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         ' The throw counter goes back to 0 and cBacaj is re-enabled for the next turn.
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         ' Upisano stays True until it is reset elsewhere, and the check at the top refuses a
         ' second entry until then.
@@ -67,7 +67,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1 : If BrPoteza = 0 Then GameOver(lZBIR.Text, lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -114,7 +114,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1 : If BrPoteza = 0 Then GameOver(lZBIR.Text, lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -123,7 +123,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1 : If BrPoteza = 0 Then GameOver(lZBIR.Text, lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez1(Me, sender, lZR, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -155,7 +155,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         sndPlay("upis.wav")
         ' The last argument is False here, where the number cells pass True.
         AddPotez1(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -164,7 +164,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1 : If BrPoteza = 0 Then GameOver(lZBIR.Text, lPlayer.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez1(Me, sender, lZ3D, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()

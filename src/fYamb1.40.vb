@@ -47,7 +47,7 @@ Partial Public Class fYamb1
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
         ' Resets the turn: lBacanje goes to 0, throwing is enabled again, the SN panel is hidden
         ' and the announcement is cleared.
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -62,7 +62,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         Call sndPlay("upis.wav")
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -105,7 +105,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         Call sndPlay("upis.wav")
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -118,7 +118,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         Call sndPlay("upis.wav")
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -155,7 +155,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         Call sndPlay("upis.wav")
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -168,7 +168,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         Call sndPlay("upis.wav")
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -206,7 +206,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         Call sndPlay("upis.wav")
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -219,7 +219,7 @@ Err:
         If BrPoteza = 0 Then GameOver(CInt(lZBIR.Text), lPlayer.Text) : Exit Sub
         Call sndPlay("upis.wav")
         Call AddPotez1(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False

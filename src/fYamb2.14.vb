@@ -88,7 +88,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
         AddPotez2(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
         ' The roll counter is reset and the roll button enabled for the next player.
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -109,7 +109,7 @@ ErrHandler:
         End If
         sndPlay("upis.wav")
         AddPotez2(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -190,7 +190,7 @@ ErrHandler:
         End If
         sndPlay("upis.wav")
         AddPotez2(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -207,7 +207,7 @@ ErrHandler:
         End If
         sndPlay("upis.wav")
         AddPotez2(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()

@@ -77,7 +77,7 @@ Partial Public Class fYamb2
 
         ' Reset the throw count and re-enable throwing for the next player, and block a second
         ' entry this turn.
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -97,7 +97,7 @@ a:      MsgBox(Err.Description, MsgBoxStyle.Critical)
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -169,7 +169,7 @@ a:      MsgBox(Err.Description, MsgBoxStyle.Critical)
 
         AddPotez2(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -188,7 +188,7 @@ a:      MsgBox(Err.Description, MsgBoxStyle.Critical)
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZDG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 

@@ -111,7 +111,7 @@ Partial Public Class fYamb2
         AddPotez2(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
         ' The next player starts with zero throws and the throw button enabled.
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
 
         cBacaj.Enabled = True
 
@@ -142,7 +142,7 @@ err1:
 
         AddPotez2(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
 
         cBacaj.Enabled = True
 
@@ -261,7 +261,7 @@ err1:
 
         AddPotez2(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
 
         cBacaj.Enabled = True
 
@@ -291,7 +291,7 @@ err1:
 
         AddPotez2(Me, sender, lZG, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje.Text = CInt(0)
+        lBacanje.Text = 0
 
         cBacaj.Enabled = True
 

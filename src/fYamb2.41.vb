@@ -135,7 +135,7 @@ Partial Public Class fYamb2
 
         ' Resets the throw counter, reopens the throw button, drops the announcement and marks the
         ' entry done, then swaps pct1 and pct2 to hand over the turn.
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -155,7 +155,7 @@ err1:
         End If
         sndPlay("upis.wav")
         AddPotez2(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -282,7 +282,7 @@ err1:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -301,7 +301,7 @@ err1:
         End If
         sndPlay("upis.wav")
         AddPotez2(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False

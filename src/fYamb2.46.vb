@@ -51,7 +51,7 @@ Partial Public Class fYamb2
 
         ' By this point the labels passed in already hold the updated totals.
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -75,7 +75,7 @@ Err1:
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -122,7 +122,7 @@ Err1:
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -141,7 +141,7 @@ Err1:
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -187,7 +187,7 @@ Err1:
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -206,7 +206,7 @@ Err1:
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -250,7 +250,7 @@ Err1:
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False
@@ -268,7 +268,7 @@ Err1:
         sndPlay("upis.wav")
 
         AddPotez2(Me, sender, lZ3SN, lZbir3, lZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         SN.Visible = False
         SlNajava = False

@@ -63,7 +63,7 @@ Partial Public Class fYamb2
         Else
             sndPlay("upis.wav")
             AddPotez2(Me, CType(sender, System.Windows.Forms.Label), l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             ' Upisano blocks a second entry in this turn.
             Upisano = True
@@ -82,7 +82,7 @@ l0:
         Else
             sndPlay("upis.wav")
             AddPotez2(Me, CType(sender, System.Windows.Forms.Label), l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()
@@ -143,7 +143,7 @@ l0:
         Else
             sndPlay("upis.wav")
             AddPotez2(Me, CType(sender, System.Windows.Forms.Label), l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()
@@ -159,7 +159,7 @@ l0:
         Else
             sndPlay("upis.wav")
             AddPotez2(Me, CType(sender, System.Windows.Forms.Label), l1ZDG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje.Text = CStr(0)
+            lBacanje.Text = 0
             cBacaj.Enabled = True
             Upisano = True
             OcistiSvaPolja()

@@ -74,7 +74,7 @@ Partial Public Class fYamb2
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1ZG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         ' The throw counter is reset and rolling is enabled again for the next player.
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True
         ' Upisano blocks a second write in the same turn until it is cleared elsewhere.
         Upisano = True: OcistiSvaPolja()
         pct2.Visible = False: pct1.Visible = True
@@ -90,7 +90,7 @@ Err1:
 
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1ZG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True
         Upisano = True: OcistiSvaPolja()
         pct2.Visible = False: pct1.Visible = True
         l1G4.Text = "0"
@@ -149,7 +149,7 @@ Err1:
 
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1ZG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True
         Upisano = True: OcistiSvaPolja()
         pct2.Visible = False: pct1.Visible = True
         Exit Sub
@@ -161,7 +161,7 @@ Err1:
 
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1ZG, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True
         Upisano = True: OcistiSvaPolja()
         pct2.Visible = False: pct1.Visible = True
         ' Forces this field to "0" after the error path has recorded the move.

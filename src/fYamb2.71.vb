@@ -81,7 +81,7 @@ Partial Public Class fYamb2
         AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
         ' Resets the throw counter and enables throwing for the next player.
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -99,7 +99,7 @@ greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -173,7 +173,7 @@ greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -190,7 +190,7 @@ greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -255,7 +255,7 @@ greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -272,7 +272,7 @@ greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -341,7 +341,7 @@ greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, _
         False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -358,7 +358,7 @@ greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, _
         Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()

@@ -51,7 +51,7 @@ Partial Public Class fYamb2
         AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
         ' Resetting the throw count to 0 and enabling cBacaj lets the first player start rolling.
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -69,7 +69,7 @@ L0:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -118,7 +118,7 @@ L0:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -134,7 +134,7 @@ L0:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -182,7 +182,7 @@ L0:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -198,7 +198,7 @@ L0:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -246,7 +246,7 @@ L0:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3G, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 
@@ -262,7 +262,7 @@ L0:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3G, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
 
-        lBacanje.Text = CType(0, Byte)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
 

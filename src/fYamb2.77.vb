@@ -42,7 +42,7 @@ Partial Public Class fYamb2
         AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         ' Resetting the throw counter and re-enabling the throw button lets the next player start
         ' a fresh sequence.
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         ' This blocks a second write in the same turn. The check at the top of every handler reads
         ' it.
@@ -58,7 +58,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3R, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -90,7 +90,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -103,7 +103,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3D, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -133,7 +133,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -146,7 +146,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -176,7 +176,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()
@@ -189,7 +189,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub '-------------------------------------------------------УПИС-----------------------------------------------------------
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         OcistiSvaPolja()

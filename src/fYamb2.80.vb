@@ -81,7 +81,7 @@ Dalje:
         AddPotez2(Me, sender, l1Z2g, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2g.Text, False)
 
         ' Resetting the throw count and enabling the throw button prepares the next player's turn.
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()
@@ -102,7 +102,7 @@ Greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z2g, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2g.Text, False)
 
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()
@@ -180,7 +180,7 @@ Dalje:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
 
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()
@@ -199,7 +199,7 @@ Greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
 
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()
@@ -277,7 +277,7 @@ Dalje:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z2D, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2D.Text, False)
 
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()
@@ -296,7 +296,7 @@ Greska:
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z2D, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2D.Text, False)
 
-        lBacanje.Text = CStr(0)
+        lBacanje.Text = 0
         cBacaj.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()

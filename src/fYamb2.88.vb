@@ -78,7 +78,7 @@ Partial Public Class fYamb2
         AddPotez2(Me, sender, l1ZN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
         ' Upisano blocks any further write this turn. Hiding pct2 and showing pct1 hands the turn
         ' to the first player.
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True : Najava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True : Najava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
         Exit Sub
 ' The error path repeats the normal tail without recomputing totals. The field is forced to "0"
 ' only after AddPotez2 has recorded the move.
@@ -87,7 +87,7 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1ZN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True : Najava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True : l1N6.Text = "0" : l1N6.ForeColor = Color.Yellow
+        lBacanje.Text = 0 : cBacaj.Enabled = True : Najava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True : l1N6.Text = "0" : l1N6.ForeColor = Color.Yellow
     End Sub
     Private Sub l1SN2para_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles l1SN2para.Click
         On Error GoTo Err
@@ -128,14 +128,14 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
         ' Hiding SN1 and clearing SlNajava ends the column announcement along with the turn.
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
         Exit Sub
 Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
         ' The failed field is set to "0" so it counts as filled, but l1Z3SN and the sums stay as
         ' they were.
         l1SN2para.Text = "0"
@@ -174,13 +174,13 @@ Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
+        lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True
         Exit Sub
 Err:    MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza -= 1
         If BrPoteza = 0 Then GameOver2(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez2(Me, sender, l1Z3SN, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
-        lBacanje.Text = CStr(0) : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True : l1SNTriling.Text = "0"
+        lBacanje.Text = 0 : cBacaj.Enabled = True : SN1.Visible = False : SlNajava = False : Upisano = True : OcistiSvaPolja() : pct2.Visible = False : pct1.Visible = True : l1SNTriling.Text = "0"
     End Sub
 End Class

@@ -93,8 +93,8 @@ Partial Public Class fYamb4
         If BrPoteza = 0 Then GameOver4(CType(lZBIR.Text, Integer), lPlayer.Text, CType(l1ZBIR.Text, Integer), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, True, False, l1Z2SN, l1Zbir2, l1Z2SN.Text, True)
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Dirigovano = False
@@ -143,8 +143,8 @@ Err_Renamed_Click:
         If BrPoteza = 0 Then GameOver4(CType(lZBIR.Text, Integer), lPlayer.Text, CType(l1ZBIR.Text, Integer), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, True, False, l1Z2SN, l1Zbir2, l1Z2SN.Text, True)
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Dirigovano = False

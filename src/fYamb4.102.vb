@@ -88,8 +88,8 @@ Partial Public Class fYamb4
             ' The move is recorded before the dice and turn state below are cleared.
             AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
             ' Both players' roll counters restart from 0 for the next turn.
-            lBacanje2.Text = CStr(0)
-            lBacanje1.Text = CStr(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             Dirigovano = False
@@ -149,8 +149,8 @@ Err_Handler:
         Else
             sndPlay("upis.wav")
             AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje2.Text = CStr(0)
-            lBacanje1.Text = CStr(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             Dirigovano = False
@@ -268,8 +268,8 @@ Err_Handler:
             sndPlay("upis.wav")
             ' The move is recorded before the dice and turn state are cleared.
             AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje2.Text = CStr(0)
-            lBacanje1.Text = CStr(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             Dirigovano = False
@@ -325,8 +325,8 @@ Err_Handler:
         Else
             sndPlay("upis.wav")
             AddPotez4(Me, sender, l1ZSN, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje2.Text = CStr(0)
-            lBacanje1.Text = CStr(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             Dirigovano = False

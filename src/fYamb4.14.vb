@@ -105,8 +105,8 @@ Partial Public Class fYamb4
         ' The ones handler also passes lZ2S and lZbir2, since this move can change them.
         AddPotez4(Me, sender, lZS, lZbir1, lZBIR, True, False, lZ2S, lZbir2, lZ2S.Text, True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
 
@@ -158,8 +158,8 @@ Errs:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, lZS, lZbir1, lZBIR, True, False, lZ2S, lZbir2, lZ2S.Text, True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
 
@@ -270,8 +270,8 @@ Errs:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
 
@@ -315,8 +315,8 @@ Errs:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
 

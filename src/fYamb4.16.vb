@@ -96,8 +96,8 @@ Partial Public Class fYamb4
 
         ' Clears the dice, roll counters and announcement so that the second player starts a fresh
         ' turn.
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True
@@ -136,8 +136,8 @@ GreskaPreduzeta:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True
@@ -241,8 +241,8 @@ GreskaPreduzeta:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True
@@ -281,8 +281,8 @@ GreskaPreduzeta:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, lZS, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True

@@ -89,8 +89,8 @@ Partial Public Class fYamb4
 
         mMain.sndPlay("upis.wav")
         AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
-        Me.lBacanje2.Text = CStr(0)
-        Me.lBacanje1.Text = CStr(0)
+        Me.lBacanje2.Text = 0
+        Me.lBacanje1.Text = 0
         Me.cBacaj.Enabled = True
         Me.cBacaj1.Enabled = True
         ' The Upisano check at the top refuses any further write while this stays True.
@@ -134,8 +134,8 @@ ErrHand:
 
         mMain.sndPlay("upis.wav")
         AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
-        Me.lBacanje2.Text = CStr(0)
-        Me.lBacanje1.Text = CStr(0)
+        Me.lBacanje2.Text = 0
+        Me.lBacanje1.Text = 0
         Me.cBacaj.Enabled = True
         Me.cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -240,8 +240,8 @@ ErrHand:
 
         mMain.sndPlay("upis.wav")
         AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
-        Me.lBacanje2.Text = CStr(0)
-        Me.lBacanje1.Text = CStr(0)
+        Me.lBacanje2.Text = 0
+        Me.lBacanje1.Text = 0
         Me.cBacaj.Enabled = True
         Me.cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -283,8 +283,8 @@ ErrHand:
 
         mMain.sndPlay("upis.wav")
         AddPotez4(Me, sender, Me.lZG, Me.lZbir1, Me.lZBIR, False, True, Nothing, Nothing, "0", False)
-        Me.lBacanje2.Text = CStr(0)
-        Me.lBacanje1.Text = CStr(0)
+        Me.lBacanje2.Text = 0
+        Me.lBacanje1.Text = 0
         Me.cBacaj.Enabled = True
         Me.cBacaj1.Enabled = True
         mMain.Upisano = True

@@ -106,8 +106,8 @@ Partial Public Class fYamb4
         ' the new lZ2SN text.
         mPonistiUpis.AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, True, False, lZ2SN, lZbir2, lZ2SN.Text, True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
 
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
@@ -166,8 +166,8 @@ Err_Picture:
 
         mPonistiUpis.AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, True, False, lZ2SN, lZbir2, lZ2SN.Text, True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
 
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
@@ -282,8 +282,8 @@ Err_Picture:
         ' not change them.
         mPonistiUpis.AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
 
@@ -335,8 +335,8 @@ Err_Picture:
 
         mPonistiUpis.AddPotez4(Me, sender, lZSN, lZbir1, lZBIR, False, True, Nothing, Nothing, "0", True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
 

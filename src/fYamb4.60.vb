@@ -104,8 +104,8 @@ Partial Public Class fYamb4
         AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         'omoguci baj dugme
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
@@ -176,8 +176,8 @@ greska:
         AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         'omoguci baj dugme
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
@@ -325,8 +325,8 @@ greska:
         AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         'omoguci baj dugme
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
@@ -395,8 +395,8 @@ greska:
         AddPotez4(Me, sender, l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
 
         'vracanje cekova na nulu
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         'omoguci baj dugme
         cBacaj.Enabled = True
         cBacaj1.Enabled = True

@@ -87,8 +87,8 @@ Partial Public Class fYamb4
         ' The undo step is recorded only after the cell and all totals are updated, so it captures
         ' the finished entry.
         mPonistiUpis.AddPotez4(Me, CType(sender, System.Windows.Forms.Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -137,8 +137,8 @@ L0:
         End If
         mMain.sndPlay("upis.wav")
         mPonistiUpis.AddPotez4(Me, CType(sender, System.Windows.Forms.Label), l1ZS, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -242,8 +242,8 @@ L0:
         End If
         mMain.sndPlay("upis.wav")
         mPonistiUpis.AddPotez4(Me, CType(sender, System.Windows.Forms.Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         mMain.Upisano = True
@@ -288,8 +288,8 @@ L0:
         End If
         mMain.sndPlay("upis.wav")
         mPonistiUpis.AddPotez4(Me, CType(sender, System.Windows.Forms.Label), l1ZGD, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         mMain.Upisano = True

@@ -71,8 +71,8 @@ gotoSum4:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         ' Upisano stops a second entry until it is cleared elsewhere.
@@ -119,8 +119,8 @@ err1:
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1ZDG, l1Zbir1, l1ZBIR, True, False, l1Z2DG, l1Zbir2, l1Z2DG.Text, True)
 
-        lBacanje2.Text = CInt(0)
-        lBacanje1.Text = CInt(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True

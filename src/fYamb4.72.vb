@@ -90,8 +90,8 @@ Partial Public Class fYamb4
         sndPlay("upis.wav")
         ' Records the move so it can be undone.
         AddPotez4(Me, sender, l1ZG, l1Zbir1, l1ZBIR, True, False, l1Z2g, l1Zbir2, l1Z2g.Text, True)
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         ' Upisano blocks a second entry in the same turn.
@@ -138,8 +138,8 @@ Kraj:
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1ZG, l1Zbir1, l1ZBIR, True, False, l1Z2g, l1Zbir2, l1Z2g.Text, True)
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True

@@ -93,8 +93,8 @@ Partial Public Class fYamb4
         Else
             sndPlay("upis.wav")
             Call AddPotez4(Me, sender, l1ZR, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje2.Text = CInt(0)
-            lBacanje1.Text = CInt(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             ' Upisano blocks a second entry in this turn, as checked at the top of the handler.
@@ -152,8 +152,8 @@ on_error2:
         Else
             sndPlay("upis.wav")
             Call AddPotez4(Me, sender, l1ZR, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje2.Text = CInt(0)
-            lBacanje1.Text = CInt(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             Upisano = True
@@ -280,8 +280,8 @@ on_error2:
         Else
             sndPlay("upis.wav")
             Call AddPotez4(Me, sender, l1ZR, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje2.Text = CInt(0)
-            lBacanje1.Text = CInt(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             Upisano = True
@@ -336,8 +336,8 @@ on_error2:
         Else
             sndPlay("upis.wav")
             Call AddPotez4(Me, sender, l1ZR, l1Zbir1, l1ZBIR, False, True, Nothing, Nothing, "0", True)
-            lBacanje2.Text = CInt(0)
-            lBacanje1.Text = CInt(0)
+            lBacanje2.Text = 0
+            lBacanje1.Text = 0
             cBacaj.Enabled = True
             cBacaj1.Enabled = True
             Upisano = True

@@ -46,7 +46,7 @@ Partial Public Class fYamb4
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         Call sndPlay("upis.wav")
         AddPotez4(Me, sender, l1Z2DG, l1Zbir2, l1ZBIR, True, True, , , l1Z2DG.Text, False)
-        lBacanje2.Text = CStr(0) : lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         ' Blocks a second write in the same turn until the flag is cleared elsewhere.
         Upisano = True
@@ -77,7 +77,7 @@ greska:
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         Call sndPlay("upis.wav")
         AddPotez4(Me, sender, l1Z2DG, l1Zbir2, l1ZBIR, True, True, , , l1Z2DG.Text, False)
-        lBacanje2.Text = CStr(0) : lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()
@@ -128,7 +128,7 @@ greska:
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         Call sndPlay("upis.wav")
         AddPotez4(Me, sender, l1Z2g, l1Zbir2, l1ZBIR, True, True, , , l1Z2g.Text, False)
-        lBacanje2.Text = CStr(0) : lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()
@@ -151,7 +151,7 @@ greska:
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         Call sndPlay("upis.wav")
         AddPotez4(Me, sender, l1Z2g, l1Zbir2, l1ZBIR, True, True, , , l1Z2g.Text, False)
-        lBacanje2.Text = CStr(0) : lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0 : lBacanje1.Text = 0
         cBacaj.Enabled = True : cBacaj1.Enabled = True
         Upisano = True
         Call OcistiSvaPolja()

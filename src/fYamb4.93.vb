@@ -53,8 +53,8 @@ preskoci11_:    End If
         ' final values.
         AddPotez4(Me, sender, l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
         ' Both players' throw counters restart at zero for the next turn.
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True
@@ -97,8 +97,8 @@ err_:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         sndPlay("upis.wav")
         AddPotez4(Me, sender, l1Z2R, l1Zbir2, l1ZBIR, True, True, Nothing, Nothing, l1Z2R.Text, False)
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Upisano = True
@@ -220,8 +220,8 @@ preskoci1_:    End If
         ' l1Z2N and l1Zbir2 are passed too, because writing ones can also change the Max-Min row.
         ' The final True stores that the move was directed.
         AddPotez4(Me, sender, l1ZN, l1Zbir1, l1ZBIR, True, False, l1Z2N, l1Zbir2, l1Z2N.Text, True) 'pamti da je dirigovano
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         ' Clearing Najava here means the next turn starts without an announcement.
@@ -270,8 +270,8 @@ err_:   MsgBox(Err.Description, MsgBoxStyle.Critical)
         BrPoteza = BrPoteza - 1
         If BrPoteza = 0 Then GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text) : Exit Sub
         AddPotez4(Me, sender, l1ZN, l1Zbir1, l1ZBIR, True, False, l1Z2N, l1Zbir2, l1Z2N.Text, True) 'pamti da je dirigovano
-        lBacanje2.Text = CStr(0)
-        lBacanje1.Text = CStr(0)
+        lBacanje2.Text = 0
+        lBacanje1.Text = 0
         cBacaj.Enabled = True
         cBacaj1.Enabled = True
         Najava = False
