@@ -59,12 +59,7 @@ Partial Public Class fYamb4
             If BrPoteza = 0 Then
                 ' The first player's total and name are paired with lZBIR and lPlayer. This
                 ' column's total and name are paired with l1ZBIR and lPlayer2.
-                Dim lModZbir As Integer = CInt(lZBIR.Text)
-                Dim aModName As String = lPlayer.Text
-                Dim nModZbir As Integer = CInt(l1ZBIR.Text)
-                Dim nModName As String = lPlayer2.Text
-
-                GameOver4(lModZbir, aModName, nModZbir, nModName)
+                GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Else
                 sndPlay("upis.wav")
                 Call AddPotez4(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
@@ -122,12 +117,7 @@ Err1:
 
             BrPoteza = BrPoteza - 1
             If BrPoteza = 0 Then
-                Dim lModZbir As Integer = CInt(lZBIR.Text)
-                Dim aModName As String = lPlayer.Text
-                Dim nModZbir As Integer = CInt(l1ZBIR.Text)
-                Dim nModName As String = lPlayer2.Text
-
-                GameOver4(lModZbir, aModName, nModZbir, nModName)
+                GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Else
                 sndPlay("upis.wav")
                 Call AddPotez4(Me, sender, l1Z3S, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
@@ -218,12 +208,7 @@ Err1:
 
             BrPoteza = BrPoteza - 1
             If BrPoteza = 0 Then
-                Dim lModZbir As Integer = CInt(lZBIR.Text)
-                Dim aModName As String = lPlayer.Text
-                Dim nModZbir As Integer = CInt(l1ZBIR.Text)
-                Dim nModName As String = lPlayer2.Text
-
-                GameOver4(lModZbir, aModName, nModZbir, nModName)
+                GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Else
                 sndPlay("upis.wav")
                 Call AddPotez4(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
@@ -270,12 +255,7 @@ Err1:
 
             BrPoteza = BrPoteza - 1
             If BrPoteza = 0 Then
-                Dim lModZbir As Integer = CInt(lZBIR.Text)
-                Dim aModName As String = lPlayer.Text
-                Dim nModZbir As Integer = CInt(l1ZBIR.Text)
-                Dim nModName As String = lPlayer2.Text
-
-                GameOver4(lModZbir, aModName, nModZbir, nModName)
+                GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Else
                 sndPlay("upis.wav")
                 Call AddPotez4(Me, sender, l1Z3GD, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
@@ -364,12 +344,7 @@ Err1:
 
             BrPoteza = BrPoteza - 1
             If BrPoteza = 0 Then
-                Dim lModZbir As Integer = CInt(lZBIR.Text)
-                Dim aModName As String = lPlayer.Text
-                Dim nModZbir As Integer = CInt(l1ZBIR.Text)
-                Dim nModName As String = lPlayer2.Text
-
-                GameOver4(lModZbir, aModName, nModZbir, nModName)
+                GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Else
                 sndPlay("upis.wav")
                 Call AddPotez4(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
@@ -416,12 +391,7 @@ Err1:
 
             BrPoteza = BrPoteza - 1
             If BrPoteza = 0 Then
-                Dim lModZbir As Integer = CInt(lZBIR.Text)
-                Dim aModName As String = lPlayer.Text
-                Dim nModZbir As Integer = CInt(l1ZBIR.Text)
-                Dim nModName As String = lPlayer2.Text
-
-                GameOver4(lModZbir, aModName, nModZbir, nModName)
+                GameOver4(CInt(lZBIR.Text), lPlayer.Text, CInt(l1ZBIR.Text), lPlayer2.Text)
             Else
                 sndPlay("upis.wav")
                 Call AddPotez4(Me, sender, l1Z3DG, l1Zbir3, l1ZBIR, False, True, Nothing, Nothing, "0", False)
