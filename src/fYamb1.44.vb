@@ -482,7 +482,6 @@ Partial Public Class fYamb1
     ''' SlNajava, so clicking lSN2 after lSN1 closes the panel rather than opening another.
     ''' </summary>
     Private Sub lSN1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lSN1.MouseDown
-        Dim l1 As Label = lSN1
         If e.Button = Windows.Forms.MouseButtons.Right Then
             RightButton = True
             If Upisano Then
@@ -492,7 +491,7 @@ Partial Public Class fYamb1
 
             If lBacanje.Text = "1" Then
                 ' Here "N" counts as filled as well, so only an empty cell may toggle the panel.
-                If (l1.Text <> "") Then
+                If (lSN1.Text <> "") Then
                     MsgBox("Polje je popunjeno!" & vbNewLine & "Izaberite bilo koje prazno polje.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
@@ -522,7 +521,6 @@ Partial Public Class fYamb1
     ''' This follows the same rules as lSN1_MouseDown and toggles the same panel.
     ''' </summary>
     Private Sub lSN2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lSN2.MouseDown
-        Dim l2 As Label = lSN2
         If e.Button = Windows.Forms.MouseButtons.Right Then
             RightButton = True
             If Upisano Then
@@ -530,7 +528,7 @@ Partial Public Class fYamb1
                 Exit Sub
             End If
             If lBacanje.Text = "1" Then
-                If (l2.Text <> "") Then
+                If (lSN2.Text <> "") Then
                     MsgBox("Polje je popunjeno!" & vbNewLine & "Izaberite bilo koje prazno polje.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
@@ -556,7 +554,6 @@ Partial Public Class fYamb1
     ''' This follows the same rules as lSN1_MouseDown and toggles the same panel.
     ''' </summary>
     Private Sub lSN3_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lSN3.MouseDown
-        Dim l3 As Label = lSN3
         If e.Button = Windows.Forms.MouseButtons.Right Then
             RightButton = True
             If Upisano Then
@@ -564,7 +561,7 @@ Partial Public Class fYamb1
                 Exit Sub
             End If
             If lBacanje.Text = "1" Then
-                If (l3.Text <> "") Then
+                If (lSN3.Text <> "") Then
                     MsgBox("Polje je popunjeno!" & vbNewLine & "Izaberite bilo koje prazno polje.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
@@ -590,7 +587,6 @@ Partial Public Class fYamb1
     ''' This follows the same rules as lSN1_MouseDown and toggles the same panel.
     ''' </summary>
     Private Sub lSN4_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lSN4.MouseDown
-        Dim l4 As Label = lSN4
         If e.Button = Windows.Forms.MouseButtons.Right Then
             RightButton = True
 
@@ -600,7 +596,7 @@ Partial Public Class fYamb1
             End If
 
             If lBacanje.Text = "1" Then
-                If (l4.Text <> "") Then
+                If (lSN4.Text <> "") Then
                     MsgBox("Polje je popunjeno!" & vbNewLine & "Izaberite bilo koje prazno polje.", MsgBoxStyle.Information)
                     Exit Sub
                 End If

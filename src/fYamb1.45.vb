@@ -527,7 +527,7 @@ Error_Handler:
         ' rather than the old contents.
         If System.IO.File.Exists(mLoadSave.sIniPath) Then System.IO.File.Delete(mLoadSave.sIniPath)
         Dim objWriter As System.IO.StreamWriter = System.IO.File.CreateText(mLoadSave.sIniPath) : objWriter.Close()
-        Dim fMain As fYamb1 = Me : mLoadSave.SaveGame(fMain)
+        mLoadSave.SaveGame(Me)
         ' Records the save point for the 30-move rule on the next save, and remembers the path of
         ' the current game.
         mLoadSave.bUcitanaIgra = True : mLoadSave.CurBrojPoteza = BrPoteza : sPathIgre = mLoadSave.sIniPath
@@ -543,7 +543,7 @@ Error_Handler:
         If cdbOpen.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         mLoadSave.sIniPath = cdbOpen.FileName
         If mLoadSave.sIniPath = "" Then Exit Sub
-        Dim fMain As fYamb1 = Me : mLoadSave.LoadGame(fMain)
+        mLoadSave.LoadGame(Me)
         ' CurBrojPoteza is taken after LoadGame, so it holds the loaded game's move count. A load
         ' starts the same 30-move wait as a save.
         mLoadSave.bUcitanaIgra = True : mLoadSave.CurBrojPoteza = BrPoteza : sPathIgre = mLoadSave.sIniPath

@@ -15,8 +15,7 @@ Partial Public Class fYamb2
 
         ' The top-down column fills in order, so fives can only be scored once the fours box holds
         ' a value.
-        Dim Dg As String = lDG4.Text
-        If Dg = "" Then MsgBox("Polje nije na redu!", MsgBoxStyle.Information) : Exit Sub
+        If lDG4.Text = "" Then MsgBox("Polje nije na redu!", MsgBoxStyle.Information) : Exit Sub
 
         ' An empty Tag on all five dice means nothing was selected; confirming scores the box as
         ' zero.
@@ -119,8 +118,7 @@ a:      MsgBox(Err.Description, MsgBoxStyle.Critical)
         If SlNajava = True Then MsgBox("Polje je najavljeno!", MsgBoxStyle.Information) : Exit Sub
 
         ' Sixes can only be scored once the fives box holds a value.
-        Dim Dg As String = lDG5.Text
-        If Dg = "" Then MsgBox("Polje nije na redu!", MsgBoxStyle.Information) : Exit Sub
+        If lDG5.Text = "" Then MsgBox("Polje nije na redu!", MsgBoxStyle.Information) : Exit Sub
 
         If l1.Tag = "" And l2.Tag = "" And l3.Tag = "" And l4.Tag = "" And l5.Tag = "" Then
             Dim msg As Microsoft.VisualBasic.MsgBoxResult = MsgBox("Niste izabrali nijednu kockicu!" + vbCrLf + "Nastaviti?", MsgBoxStyle.YesNo)

@@ -397,7 +397,6 @@ Partial Public Class fYamb2
     ''' own text.
     ''' </summary>
     Private Sub lSN1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lSN1.MouseDown
-        Dim l As Label = lSN1
         If e.Button = Windows.Forms.MouseButtons.Right Then
             RightButton = True
             If pct1.Visible = False Then
@@ -409,7 +408,7 @@ Partial Public Class fYamb2
                 Exit Sub
             End If
             If lBacanje.Text = "1" Then
-                If l.Text <> "" Then
+                If lSN1.Text <> "" Then
                     MsgBox("Polje je popunjeno!" + vbNewLine + "Izaberite bilo koje prazno polje.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
