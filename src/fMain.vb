@@ -156,7 +156,6 @@ errorHandler:
         If Dir(AppPath() & "\screens", vbNormal) = "" Then MkDir(AppPath() & "\screens")
 
         'na greski snimi x1y aktivaciju windowsa
-        On Error Resume Next
         With New IxriDor.Org.Mentalis.Utilities.FileAssociation()
             .Extension = ".x1y"
             .ContentType = "application/IxriDor"
